@@ -1,0 +1,2 @@
+Namespace DesktopBridge
+End Namespace

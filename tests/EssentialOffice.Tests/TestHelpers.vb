@@ -1,0 +1,34 @@
+<Assembly: CollectionBehavior(DisableTestParallelization:=True)>
+
+''' <summary>Helpers shared by the tests: answering the program's modal boxes as a user would.</summary>
+Public Module TestHelpers
+    ''' <summary>
+    ''' Runs action; while it runs, each modal window whose title is one of the given captions is
+    ''' answered with the paired result, in order. Returns the captions that were seen.
+    ''' </summary>
+    Public Function Answering(action As Action, ParamArray answers As Tuple(Of String, DialogResult)()) As List(Of String)
+        Dim seen As New List(Of String)
+        Dim pending As New Queue(Of Tuple(Of String, DialogResult))(answers)
+        Dim timer As New Timer With {.Interval = 50}
+        AddHandler timer.Tick, Sub()
+                                   For Each f As Form In Application.OpenForms.Cast(Of Form).ToList()
+                                       If f.Modal AndAlso pending.Count > 0 AndAlso f.Text = pending.Peek().Item1 Then
+                                           seen.Add(f.Text)
+                                           f.DialogResult = pending.Dequeue().Item2
+                                       End If
+                                   Next
+                               End Sub
+        timer.Start()
+        Try
+            action()
+        Finally
+            timer.Stop()
+            timer.Dispose()
+        End Try
+        Return seen
+    End Function
+
+    Public Function Answer(caption As String, result As DialogResult) As Tuple(Of String, DialogResult)
+        Return Tuple.Create(caption, result)
+    End Function
+End Module
