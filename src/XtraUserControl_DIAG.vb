@@ -1,16 +1,16 @@
 Public Class XtraUserControl_DIAG
-    Inherits DevExpress.XtraEditors.XtraUserControl
-
+    ''' <summary>
+    ''' Created on first access to Instance and then reused, so the diagram and its unsaved edits
+    ''' stay while other pages are shown.
+    ''' </summary>
     Private Shared _instance As XtraUserControl_DIAG
-    Public Shared ReadOnly Property Instance As XtraUserControl_DIAG
+
+    Public Shared ReadOnly Property Instance() As XtraUserControl_DIAG
         Get
             If _instance Is Nothing Then
-                _instance = New XtraUserControl_DIAG()
+                _instance = New XtraUserControl_DIAG
             End If
             Return _instance
         End Get
     End Property
-
-    Friend WithEvents DiagramControl1 As New DevExpress.XtraDiagram.DiagramControl
-    Friend WithEvents PanAndZoomDockPanel1 As New DevExpress.XtraBars.Docking.DockPanel
 End Class
