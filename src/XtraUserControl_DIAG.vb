@@ -1,8 +1,5 @@
 Public Class XtraUserControl_DIAG
-    ''' <summary>
-    ''' Created on first access to Instance and then reused, so the diagram and its unsaved edits
-    ''' stay while other pages are shown.
-    ''' </summary>
+    ''' <summary>Created on first access, so the diagram keeps its edits across pages.</summary>
     Private Shared _instance As XtraUserControl_DIAG
 
     Public Shared ReadOnly Property Instance() As XtraUserControl_DIAG

@@ -69,7 +69,7 @@ Namespace DevExpress.XtraDiagram
 
         Public ReadOnly Property HasChanges As Boolean
         Friend Event Changed As EventHandler
-        Private _zoom As Single = 1
+        Friend Zoom As Single = 1
         Private _fileName As String
 
         Public Sub New()
@@ -83,23 +83,13 @@ Namespace DevExpress.XtraDiagram
             Focus()
         End Sub
 
-        Friend Property Zoom As Single
-            Get
-                Return _zoom
-            End Get
-            Set(value As Single)
-                _zoom = value
-                Arrange()
-            End Set
-        End Property
-
         Friend Sub Arrange()
             Dim theme = ThemeRegistrator.Themes.First(Function(t) t.Id = "Office")
             Dim font = theme.FontSettings
             For Each shape In Controls.OfType(Of DiagramShape)()
-                shape.Font = New Font(font.FontFamily.Name, CSng(font.FontSize) * _zoom, font.FontEffects.Style)
+                shape.Font = New Font(font.FontFamily.Name, CSng(font.FontSize) * Zoom, font.FontEffects.Style)
                 shape.BackColor = theme.ColorPalette
-                shape.Bounds = New Rectangle(AutoScrollPosition + New Size(shape.Area.X * _zoom, shape.Area.Y * _zoom), New Size(shape.Area.Width * _zoom, shape.Area.Height * _zoom))
+                shape.Bounds = New Rectangle(AutoScrollPosition + New Size(shape.Area.X * Zoom, shape.Area.Y * Zoom), New Size(shape.Area.Width * Zoom, shape.Area.Height * Zoom))
             Next
             RaiseEvent Changed(Me, EventArgs.Empty)
         End Sub
@@ -111,7 +101,7 @@ Namespace DevExpress.XtraDiagram
 
         Protected Overrides Sub OnMouseDoubleClick(e As MouseEventArgs)
             MyBase.OnMouseDoubleClick(e)
-            Dim shape As New DiagramShape With {.Area = New Rectangle((e.X - AutoScrollPosition.X) / _zoom - 60, (e.Y - AutoScrollPosition.Y) / _zoom - 30, 120, 60)}
+            Dim shape As New DiagramShape With {.Diagram = Me, .Area = New Rectangle((e.X - AutoScrollPosition.X) / Zoom - 60, (e.Y - AutoScrollPosition.Y) / Zoom - 30, 120, 60)}
             Controls.Add(shape)
             MarkChanged()
             shape.Edit()
@@ -129,7 +119,7 @@ Namespace DevExpress.XtraDiagram
                     _fileName = dialog.FileName
                 End Using
             End If
-            Call New XElement("Diagram", Controls.OfType(Of DiagramShape)().Select(Function(s) New XElement("Shape", New XAttribute("X", s.Area.X), New XAttribute("Y", s.Area.Y), New XAttribute("Width", s.Area.Width), New XAttribute("Height", s.Area.Height), s.Text))).Save(_fileName)
+            Call New XElement("Diagram", Controls.OfType(Of DiagramShape)().Select(Function(s) New XElement("Shape", New XAttribute("Bounds", s.Area), s.Text))).Save(_fileName)
             _HasChanges = False
         End Sub
     End Class
@@ -139,6 +129,7 @@ Namespace DevExpress.XtraDiagram
         Inherits Label
 
         Friend Area As Rectangle
+        Friend Diagram As DiagramControl
         Private _grip As Point
 
         Public Sub New()
@@ -146,12 +137,6 @@ Namespace DevExpress.XtraDiagram
             TextAlign = ContentAlignment.MiddleCenter
             ForeColor = Color.White
         End Sub
-
-        Private ReadOnly Property Diagram As DiagramControl
-            Get
-                Return Parent
-            End Get
-        End Property
 
         Friend Sub Edit()
             Dim editor As New TextBox With {.Text = Text, .Font = Font, .Dock = DockStyle.Fill, .Multiline = True, .TextAlign = HorizontalAlignment.Center}
@@ -195,7 +180,10 @@ Namespace DevExpress.XtraDiagram
             DoubleBuffered = True
             BackColor = Color.White
             Controls.Add(_zoomBar)
-            AddHandler _zoomBar.ValueChanged, Sub() _diagram.Zoom = _zoomBar.Value / 100
+            AddHandler _zoomBar.ValueChanged, Sub()
+                                                 _diagram.Zoom = _zoomBar.Value / 100
+                                                 _diagram.Arrange()
+                                             End Sub
         End Sub
 
         Public Property Diagram As DiagramControl
@@ -209,8 +197,9 @@ Namespace DevExpress.XtraDiagram
         End Property
 
         Private Function MiniatureScale() As Single
-            Dim extent = _diagram.DisplayRectangle.Size
-            Return Math.Min(Width / extent.Width, (Height - _zoomBar.Height) / extent.Height)
+            Dim origin = _diagram.AutoScrollPosition
+            Dim extent = _diagram.Controls.OfType(Of DiagramShape)().Aggregate(_diagram.ClientRectangle, Function(r, shape) Rectangle.Union(r, shape.Bounds))
+            Return Math.Min(Width / (extent.Right - origin.X), (Height - _zoomBar.Height) / (extent.Bottom - origin.Y))
         End Function
 
         Protected Overrides Sub OnPaint(e As PaintEventArgs)
@@ -223,10 +212,15 @@ Namespace DevExpress.XtraDiagram
             e.Graphics.DrawRectangle(New Pen(Color.Red, 2 / s), New Rectangle(Point.Empty, _diagram.ClientSize))
         End Sub
 
-        Protected Overrides Sub OnMouseDown(e As MouseEventArgs)
+        Protected Overrides Sub OnMouseMove(e As MouseEventArgs)
+            If e.Button <> MouseButtons.Left Then Return
             Dim s = MiniatureScale()
             _diagram.AutoScrollPosition = New Point(e.X / s - _diagram.ClientSize.Width / 2, e.Y / s - _diagram.ClientSize.Height / 2)
             _diagram.Arrange()
+        End Sub
+
+        Protected Overrides Sub OnMouseDown(e As MouseEventArgs)
+            OnMouseMove(e)
         End Sub
     End Class
 End Namespace
