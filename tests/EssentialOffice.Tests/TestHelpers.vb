@@ -28,6 +28,18 @@ Public Module TestHelpers
         Return seen
     End Function
 
+    ''' <summary>
+    ''' A shown main window. The pages are shared by every window, so they are taken out of this one
+    ''' when it closes, before it disposes of its controls, and the next window can host them again.
+    ''' </summary>
+    Public Function ShownForm1() As Form1
+        Dim f As New Form1()
+        AddHandler f.FormClosed, Sub() f.PanelControl1.Controls.Clear()
+        f.Show()
+        Application.DoEvents()
+        Return f
+    End Function
+
     Public Function Answer(caption As String, result As DialogResult) As Tuple(Of String, DialogResult)
         Return Tuple.Create(caption, result)
     End Function
