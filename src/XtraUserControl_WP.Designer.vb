@@ -1,6 +1,147 @@
+<Global.Microsoft.VisualBasic.CompilerServices.DesignerGenerated()> _
 Partial Class XtraUserControl_WP
     Inherits DevExpress.XtraEditors.XtraUserControl
 
+    'UserControl overrides dispose to clean up the component list.
+    <System.Diagnostics.DebuggerNonUserCode()> _
+    Protected Overrides Sub Dispose(ByVal disposing As Boolean)
+        If disposing AndAlso components IsNot Nothing Then
+            components.Dispose()
+        End If
+        MyBase.Dispose(disposing)
+    End Sub
+
+    'Required by the Windows Form Designer
+    Private components As System.ComponentModel.IContainer
+
+    'NOTE: The following procedure is required by the Windows Form Designer
+    'It can be modified using the Windows Form Designer.  
+    'Do not modify it using the code editor.
+    <System.Diagnostics.DebuggerStepThrough()> _
+    Private Sub InitializeComponent()
+        Me.components = New System.ComponentModel.Container()
+        Me.RibbonControl1 = New DevExpress.XtraBars.Ribbon.RibbonControl()
+        Me.FileCloseButton_WordProcessor = New DevExpress.XtraBars.BarButtonItem()
+        Me.RibbonPage1 = New DevExpress.XtraBars.Ribbon.RibbonPage()
+        Me.RibbonPageGroup1 = New DevExpress.XtraBars.Ribbon.RibbonPageGroup()
+        Me.RichEditControl1 = New DevExpress.XtraRichEdit.RichEditControl()
+        Me.SpellChecker1 = New DevExpress.XtraSpellChecker.SpellChecker()
+        Me.RibbonStatusBar1 = New DevExpress.XtraBars.Ribbon.RibbonStatusBar()
+        Me.BarStaticItem_PageCount = New DevExpress.XtraBars.BarStaticItem()
+        Me.BarStaticItem_WordCount = New DevExpress.XtraBars.BarStaticItem()
+        Me.BarStaticItem_Line = New DevExpress.XtraBars.BarStaticItem()
+        Me.BarStaticItem_Column = New DevExpress.XtraBars.BarStaticItem()
+        Me.BarStaticItem_CapsLock = New DevExpress.XtraBars.BarStaticItem()
+        Me.BarStaticItem_NumLock = New DevExpress.XtraBars.BarStaticItem()
+        Me.BarStaticItem_Insert = New DevExpress.XtraBars.BarStaticItem()
+        Me.Timer1 = New System.Windows.Forms.Timer(Me.components)
+        Me.SuspendLayout()
+        '
+        'RibbonControl1
+        '
+        Me.RibbonControl1.Location = New System.Drawing.Point(0, 0)
+        Me.RibbonControl1.Name = "RibbonControl1"
+        Me.RibbonControl1.Pages.Add(Me.RibbonPage1)
+        Me.RibbonControl1.Size = New System.Drawing.Size(772, 79)
+        Me.RibbonControl1.Toolbar.ItemLinks.Add(Me.FileCloseButton_WordProcessor)
+        '
+        'FileCloseButton_WordProcessor
+        '
+        Me.FileCloseButton_WordProcessor.Caption = "Close"
+        Me.FileCloseButton_WordProcessor.Name = "FileCloseButton_WordProcessor"
+        '
+        'RibbonPage1
+        '
+        Me.RibbonPage1.Groups.Add(Me.RibbonPageGroup1)
+        Me.RibbonPage1.Text = "File"
+        '
+        'RibbonPageGroup1
+        '
+        Me.RibbonPageGroup1.ItemLinks.Add(Me.FileCloseButton_WordProcessor)
+        Me.RibbonPageGroup1.Text = "Common"
+        '
+        'RichEditControl1
+        '
+        Me.RichEditControl1.Dock = System.Windows.Forms.DockStyle.Fill
+        Me.RichEditControl1.Location = New System.Drawing.Point(0, 79)
+        Me.RichEditControl1.Name = "RichEditControl1"
+        Me.RichEditControl1.Size = New System.Drawing.Size(772, 590)
+        Me.RichEditControl1.SpellChecker = Me.SpellChecker1
+        Me.RichEditControl1.TabIndex = 0
+        '
+        'SpellChecker1
+        '
+        Me.SpellChecker1.Culture = New System.Globalization.CultureInfo("en-GB")
+        '
+        'RibbonStatusBar1
+        '
+        Me.RibbonStatusBar1.ItemLinks.Add(Me.BarStaticItem_PageCount)
+        Me.RibbonStatusBar1.ItemLinks.Add(Me.BarStaticItem_WordCount)
+        Me.RibbonStatusBar1.ItemLinks.Add(Me.BarStaticItem_Line)
+        Me.RibbonStatusBar1.ItemLinks.Add(Me.BarStaticItem_Column)
+        Me.RibbonStatusBar1.ItemLinks.Add(Me.BarStaticItem_CapsLock)
+        Me.RibbonStatusBar1.ItemLinks.Add(Me.BarStaticItem_NumLock)
+        Me.RibbonStatusBar1.ItemLinks.Add(Me.BarStaticItem_Insert)
+        Me.RibbonStatusBar1.Location = New System.Drawing.Point(0, 669)
+        Me.RibbonStatusBar1.Name = "RibbonStatusBar1"
+        Me.RibbonStatusBar1.Size = New System.Drawing.Size(772, 22)
+        '
+        'BarStaticItem_PageCount
+        '
+        Me.BarStaticItem_PageCount.Caption = "Page: 1/1"
+        Me.BarStaticItem_PageCount.Name = "BarStaticItem_PageCount"
+        '
+        'BarStaticItem_WordCount
+        '
+        Me.BarStaticItem_WordCount.Caption = "Words: 0"
+        Me.BarStaticItem_WordCount.Name = "BarStaticItem_WordCount"
+        '
+        'BarStaticItem_Line
+        '
+        Me.BarStaticItem_Line.Caption = "Line: 1"
+        Me.BarStaticItem_Line.Name = "BarStaticItem_Line"
+        '
+        'BarStaticItem_Column
+        '
+        Me.BarStaticItem_Column.Caption = "Column: 1"
+        Me.BarStaticItem_Column.Name = "BarStaticItem_Column"
+        '
+        'BarStaticItem_CapsLock
+        '
+        Me.BarStaticItem_CapsLock.Name = "BarStaticItem_CapsLock"
+        '
+        'BarStaticItem_NumLock
+        '
+        Me.BarStaticItem_NumLock.Name = "BarStaticItem_NumLock"
+        '
+        'BarStaticItem_Insert
+        '
+        Me.BarStaticItem_Insert.Caption = "INSERT"
+        Me.BarStaticItem_Insert.Name = "BarStaticItem_Insert"
+        '
+        'Timer1
+        '
+        Me.Timer1.Enabled = True
+        '
+        'XtraUserControl_WP
+        '
+        Me.AutoScaleDimensions = New System.Drawing.SizeF(6.0!, 13.0!)
+        Me.AutoScaleMode = System.Windows.Forms.AutoScaleMode.Font
+        Me.Controls.Add(Me.RichEditControl1)
+        Me.Controls.Add(Me.RibbonStatusBar1)
+        Me.Controls.Add(Me.RibbonControl1)
+        Me.Name = "XtraUserControl_WP"
+        Me.Size = New System.Drawing.Size(772, 691)
+        Me.ResumeLayout(False)
+        Me.PerformLayout()
+
+    End Sub
+
+    Friend WithEvents RibbonControl1 As DevExpress.XtraBars.Ribbon.RibbonControl
+    Friend WithEvents RibbonPage1 As DevExpress.XtraBars.Ribbon.RibbonPage
+    Friend WithEvents RibbonPageGroup1 As DevExpress.XtraBars.Ribbon.RibbonPageGroup
+    Friend WithEvents RichEditControl1 As DevExpress.XtraRichEdit.RichEditControl
+    Friend WithEvents SpellChecker1 As DevExpress.XtraSpellChecker.SpellChecker
     Friend WithEvents RibbonStatusBar1 As DevExpress.XtraBars.Ribbon.RibbonStatusBar
     Friend WithEvents BarStaticItem_CapsLock As DevExpress.XtraBars.BarStaticItem
     Friend WithEvents BarStaticItem_NumLock As DevExpress.XtraBars.BarStaticItem

@@ -44,7 +44,7 @@ Partial Public Class XtraUserControl_WP
 #End Region
 
 #Region "LOADS"
-    Private Sub XtraUserControl_WP_Load(sender As Object, e As EventArgs)
+    Private Sub XtraUserControl_WP_Load(sender As Object, e As EventArgs) Handles MyBase.Load
         'Set default file format to .doc
         RichEditControl1.Options.DocumentSaveOptions.DefaultFormat = DocumentFormat.Doc
 
@@ -219,7 +219,7 @@ Partial Public Class XtraUserControl_WP
     End Sub
 
     'SWITCH INSERT/OVERTYPE TEXT
-    Private Sub RichEditControl1_OvertypeChanged(sender As Object, e As EventArgs)
+    Private Sub RichEditControl1_OvertypeChanged(sender As Object, e As EventArgs) Handles RichEditControl1.OvertypeChanged
         'Switch insert/overtype band text
         If BarStaticItem_Insert.Caption = "INSERT" Then
             ' The caption itself stores the mode and flips on each change. It must start as
@@ -233,7 +233,7 @@ Partial Public Class XtraUserControl_WP
 
 #Region "DOCUMENT LOAD/SAVE/PRINT"
     'Ensures new/reopened word documents set to A4
-    Private Sub RichEditControl1_InitializeDocument(sender As Object, e As EventArgs)
+    Private Sub RichEditControl1_InitializeDocument(sender As Object, e As EventArgs) Handles RichEditControl1.InitializeDocument
         'Sets page size to A4
         RichEditControl1.Document.Sections(0).Page.PaperKind = DevExpress.Drawing.Printing.DXPaperKind.A4
 
@@ -243,7 +243,7 @@ Partial Public Class XtraUserControl_WP
     End Sub
 
     'Normal document saving
-    Private Sub RichEditControl1_DocumentClosing(sender As Object, e As CancelEventArgs)
+    Private Sub RichEditControl1_DocumentClosing(sender As Object, e As CancelEventArgs) Handles RichEditControl1.DocumentClosing
         'Ignore if no changes have been made
         If Not RichEditControl1.Modified Then
             ' An unmodified document closes without a prompt. Yes saves and No discards. There is
@@ -291,7 +291,7 @@ Partial Public Class XtraUserControl_WP
     End Function
 
     'SET PAGE/WORDCOUNT ON LOAD
-    Private Sub RichEditControl1_DocumentLoaded(sender As Object, e As EventArgs)
+    Private Sub RichEditControl1_DocumentLoaded(sender As Object, e As EventArgs) Handles RichEditControl1.DocumentLoaded
         'Populate page/word count
         Dim re As RichEditControl = TryCast(sender, RichEditControl)
         BarStaticItem_PageCount.Caption = String.Format("Page: 1/" & GetPageCount(re))
@@ -299,7 +299,7 @@ Partial Public Class XtraUserControl_WP
     End Sub
 
     'SET PAGE/LINE/COLUMN COUNT ON SELECTION CHANGED
-    Private Sub RichEditControl1_SelectionChanged(sender As Object, e As EventArgs)
+    Private Sub RichEditControl1_SelectionChanged(sender As Object, e As EventArgs) Handles RichEditControl1.SelectionChanged
         'Populate page/line/column
         Dim re As RichEditControl = TryCast(sender, RichEditControl)
         ' The page index is read from the print layout view whichever view is active. It is
@@ -325,7 +325,7 @@ Partial Public Class XtraUserControl_WP
     End Sub
 
     'SET PAGE/WORDCOUNT ON TEXT CHANGED
-    Private Sub RichEditControl1_TextChanged(sender As Object, e As EventArgs)
+    Private Sub RichEditControl1_TextChanged(sender As Object, e As EventArgs) Handles RichEditControl1.TextChanged
         'Populate page/word count
         Dim re As RichEditControl = TryCast(sender, RichEditControl)
         ' Uses the same page logic as SelectionChanged. The word count is also rebuilt here on
@@ -338,18 +338,18 @@ Partial Public Class XtraUserControl_WP
 
 #Region "FORMATTING"
     'Correct formatting when exporting
-    Private Sub RichEditControl1_BeforeExport(sender As Object, e As BeforeExportEventArgs)
+    Private Sub RichEditControl1_BeforeExport(sender As Object, e As BeforeExportEventArgs) Handles RichEditControl1.BeforeExport
         'Set the CompatibilityMode to Word2013 before exporting.
         RichEditControl1.Document.CompatibilitySettings.CompatibilityMode = DevExpress.XtraRichEdit.API.Native.CompatibilityMode.Word2013
     End Sub
 #End Region
 
 #Region "RIBBON"
-    Private Sub RibbonControl1_MinimizedChanged(sender As Object, e As EventArgs)
+    Private Sub RibbonControl1_MinimizedChanged(sender As Object, e As EventArgs) Handles RibbonControl1.MinimizedChanged
         ' Updates the in-memory setting. Load reads it back to restore the ribbon.
         My.Settings.WPRibbonMinimized = RibbonControl1.Minimized
     End Sub
-    Private Sub RibbonControl1_ToolbarLocationChanged(sender As Object, e As EventArgs)
+    Private Sub RibbonControl1_ToolbarLocationChanged(sender As Object, e As EventArgs) Handles RibbonControl1.ToolbarLocationChanged
         ' Only Default and Hidden update the setting. Any other toolbar location keeps the
         ' previous value, and Load restores every non-hidden value as Default.
         If RibbonControl1.ToolbarLocation = RibbonQuickAccessToolbarLocation.Default Then
@@ -360,7 +360,7 @@ Partial Public Class XtraUserControl_WP
         End If
     End Sub
 
-    Private Sub RichEditControl1_ActiveViewChanged(sender As Object, e As EventArgs)
+    Private Sub RichEditControl1_ActiveViewChanged(sender As Object, e As EventArgs) Handles RichEditControl1.ActiveViewChanged
         ' Load restores this value inside a Try, so an unusable stored view is skipped rather than
         ' raising an error.
         My.Settings.WPActiveView = RichEditControl1.ActiveViewType

@@ -1,0 +1,596 @@
+' Stand-in for DevExpress.XtraRichEdit (RichEditControl and its document and layout API), DevExpress.Office
+' and DevExpress.Drawing.Printing. .docx goes through NPOI, .odt through System.IO.Compression, .doc is read
+' through OpenMcdf and saved with an RTF body.
+Imports System.ComponentModel
+Imports System.IO.Compression
+Imports System.Text
+Imports System.Text.RegularExpressions
+Imports System.Xml.Linq
+Imports DevExpress.XtraRichEdit.API.Layout
+Imports DevExpress.XtraRichEdit.API.Native
+Imports XWPFDocument = NPOI.XWPF.UserModel.XWPFDocument
+Imports OpenMcdf
+
+Namespace DevExpress.Office
+    Friend Class OfficeNamespace
+    End Class
+End Namespace
+
+Namespace DevExpress.Drawing.Printing
+    Public Enum DXPaperKind
+        Letter = 1
+        A4 = 9
+    End Enum
+End Namespace
+
+Namespace DevExpress.XtraRichEdit.Layout
+    Friend Class LayoutNamespace
+    End Class
+End Namespace
+
+Namespace DevExpress.XtraRichEdit.Model
+    Public Class LangInfo
+        Public ReadOnly Property Latin As Globalization.CultureInfo
+        Public Sub New(latin As Globalization.CultureInfo, bidi As Globalization.CultureInfo, eastAsia As Globalization.CultureInfo)
+            Me.Latin = latin
+        End Sub
+    End Class
+End Namespace
+
+Namespace DevExpress.XtraRichEdit
+    Public Enum DocumentFormat
+        Undefined
+        Doc
+        OpenXml
+        Rtf
+        OpenDocument
+    End Enum
+
+    Public Enum RichEditViewType
+        Simple
+        Draft
+        PrintLayout
+    End Enum
+
+    Public Class BeforeExportEventArgs
+        Inherits EventArgs
+        Public ReadOnly Property DocumentFormat As DocumentFormat
+        Public Sub New(format As DocumentFormat)
+            DocumentFormat = format
+        End Sub
+    End Class
+
+    Public Class DocumentSaveOptions
+        Public Property DefaultFormat As DocumentFormat = DocumentFormat.OpenXml
+        Public Property CurrentFileName As String = ""
+        Public Property CurrentFormat As DocumentFormat
+    End Class
+
+    Public Class SpellCheckerOptions
+        Public Property AutoDetectDocumentCulture As Boolean = True
+    End Class
+
+    Public Class RichEditControlOptions
+        Public ReadOnly Property DocumentSaveOptions As New DocumentSaveOptions
+        Public ReadOnly Property SpellChecker As New SpellCheckerOptions
+    End Class
+
+    Public Class PrintLayoutView
+        Friend Owner As RichEditControl
+        Public ReadOnly Property CurrentPageIndex As Integer
+            Get
+                Dim caret = Owner.SelectionStart
+                Dim pages = Owner.LayoutPages()
+                Return pages.FindIndex(Function(p) p.Rows.Last().Range.Start + p.Rows.Last().Range.Length > caret)
+            End Get
+        End Property
+    End Class
+
+    Public Class RichEditViews
+        Public ReadOnly Property PrintLayoutView As New PrintLayoutView
+    End Class
+
+    Public Class DocumentLayout
+        Friend Owner As RichEditControl
+        Public Function GetPageCount() As Integer
+            Return Owner.LayoutPages().Count
+        End Function
+        Public Function GetPage(pageIndex As Integer) As LayoutPage
+            Return Owner.LayoutPages()(pageIndex)
+        End Function
+    End Class
+
+    Public Class RichEditControl
+        Inherits RichTextBox
+
+        Private Shared ReadOnly Formats As DocumentFormat() = {DocumentFormat.Doc, DocumentFormat.OpenXml, DocumentFormat.Rtf, DocumentFormat.OpenDocument}
+        Private Shared ReadOnly Extensions As String() = {".doc", ".docx", ".rtf", ".odt"}
+        Private Const Filter As String = "Word 97-2003 Document (*.doc)|*.doc|Word Document (*.docx)|*.docx|Rich Text Format (*.rtf)|*.rtf|OpenDocument Text (*.odt)|*.odt"
+        Private _activeViewType As RichEditViewType = RichEditViewType.PrintLayout
+        Private replacing As Boolean
+        Private layoutKey As String
+        Private pages As List(Of LayoutPage)
+        Private ReadOnly widths As New Dictionary(Of String, Single)
+
+        Public Event InitializeDocument As EventHandler
+        Public Event DocumentClosing As CancelEventHandler
+        Public Event DocumentLoaded As EventHandler
+        Public Event BeforeExport As EventHandler(Of BeforeExportEventArgs)
+        Public Event OvertypeChanged As EventHandler
+        Public Event ActiveViewChanged As EventHandler
+
+        Public ReadOnly Property Options As New RichEditControlOptions
+        Public ReadOnly Property Document As Document
+        Public ReadOnly Property Views As New RichEditViews
+        Public ReadOnly Property DocumentLayout As New DocumentLayout
+        Public Property SpellChecker As DevExpress.XtraSpellChecker.SpellChecker
+        Public Shadows Property Modified As Boolean
+        Public Property Overtype As Boolean
+
+        Public Sub New()
+            Document = New Document(Me)
+            Views.PrintLayoutView.Owner = Me
+            DocumentLayout.Owner = Me
+            HideSelection = False
+        End Sub
+
+        Public Property ActiveViewType As RichEditViewType
+            Get
+                Return _activeViewType
+            End Get
+            Set(value As RichEditViewType)
+                If value = _activeViewType Then Return
+                _activeViewType = value
+                RaiseEvent ActiveViewChanged(Me, EventArgs.Empty)
+            End Set
+        End Property
+
+        Public Sub CreateNewDocument(raiseInitializeDocumentEvent As Boolean)
+            If ReplaceDocument(raiseInitializeDocumentEvent, "", False) Then Options.DocumentSaveOptions.CurrentFileName = ""
+        End Sub
+
+        Public Sub LoadDocument(fileName As String, documentFormat As DocumentFormat)
+            Dim body As String = ReadBody(fileName, documentFormat)
+            If Not ReplaceDocument(True, body, body.StartsWith("{\rtf")) Then Return
+            Options.DocumentSaveOptions.CurrentFileName = fileName
+            Options.DocumentSaveOptions.CurrentFormat = documentFormat
+            RaiseEvent DocumentLoaded(Me, EventArgs.Empty)
+        End Sub
+
+        Public Sub SaveDocument()
+            Dim save = Options.DocumentSaveOptions
+            If save.CurrentFileName = "" Then
+                Using dialog As New SaveFileDialog With {.Filter = Filter, .FilterIndex = Array.IndexOf(Formats, save.DefaultFormat) + 1}
+                    If dialog.ShowDialog() <> DialogResult.OK Then Return
+                    save.CurrentFileName = dialog.FileName
+                    save.CurrentFormat = Formats(dialog.FilterIndex - 1)
+                End Using
+            End If
+            RaiseEvent BeforeExport(Me, New BeforeExportEventArgs(save.CurrentFormat))
+            WriteBody(save.CurrentFileName, save.CurrentFormat)
+            Modified = False
+        End Sub
+
+        Private Function ReplaceDocument(raiseInitializeDocumentEvent As Boolean, body As String, isRtf As Boolean) As Boolean
+            Dim closing As New CancelEventArgs
+            RaiseEvent DocumentClosing(Me, closing)
+            If closing.Cancel Then Return False
+            replacing = True
+            Clear()
+            If raiseInitializeDocumentEvent Then RaiseEvent InitializeDocument(Me, EventArgs.Empty)
+            If isRtf Then Rtf = body Else Text = body
+            ClearUndo()
+            replacing = False
+            Modified = False
+            OnTextChanged(EventArgs.Empty)
+            Return True
+        End Function
+
+        Protected Overrides Sub OnTextChanged(e As EventArgs)
+            If replacing Then Return
+            Modified = True
+            MyBase.OnTextChanged(e)
+        End Sub
+
+        Protected Overrides Sub OnKeyDown(e As KeyEventArgs)
+            Select Case e.KeyData
+                Case Keys.Control Or Keys.O
+                    Using dialog As New OpenFileDialog With {.Filter = "Documents|*.doc;*.docx;*.rtf;*.odt|" & Filter}
+                        If dialog.ShowDialog() = DialogResult.OK Then LoadDocument(dialog.FileName, Formats(Array.IndexOf(Extensions, Path.GetExtension(dialog.FileName).ToLower())))
+                    End Using
+                Case Keys.Control Or Keys.S
+                    SaveDocument()
+                Case Keys.Control Or Keys.N
+                    CreateNewDocument(True)
+                Case Keys.Insert
+                    Overtype = Not Overtype
+                    RaiseEvent OvertypeChanged(Me, EventArgs.Empty)
+                Case Keys.Control Or Keys.Alt Or Keys.P
+                    ActiveViewType = RichEditViewType.PrintLayout
+                Case Keys.Control Or Keys.Alt Or Keys.N
+                    ActiveViewType = RichEditViewType.Draft
+                Case Keys.Control Or Keys.Alt Or Keys.S
+                    ActiveViewType = RichEditViewType.Simple
+                Case Else
+                    MyBase.OnKeyDown(e)
+                    Return
+            End Select
+            e.SuppressKeyPress = True
+        End Sub
+
+        Protected Overrides Sub OnKeyPress(e As KeyPressEventArgs)
+            If Overtype AndAlso SelectionLength = 0 AndAlso Not Char.IsControl(e.KeyChar) AndAlso SelectionStart < TextLength AndAlso Text(SelectionStart) <> vbLf Then SelectionLength = 1
+            MyBase.OnKeyPress(e)
+        End Sub
+
+        Protected Overrides Sub OnMouseUp(e As MouseEventArgs)
+            MyBase.OnMouseUp(e)
+            If e.Button = MouseButtons.Right AndAlso SpellChecker IsNot Nothing AndAlso SpellChecker.SpellCheckMode = DevExpress.XtraSpellChecker.SpellCheckMode.AsYouType Then SpellChecker.ShowSuggestions(Me, e.Location)
+        End Sub
+
+        Friend Sub ApplyDefaults()
+            Dim properties = Document.DefaultCharacterProperties
+            Dim wasModified = Modified
+            replacing = True
+            Font = New Font(properties.FontName, properties.FontSize)
+            ForeColor = properties.ForeColor
+            replacing = False
+            Modified = wasModified
+        End Sub
+
+        ' Lays the text out in rows and pages from the font and the page size, with one-inch margins.
+        Friend Function LayoutPages() As List(Of LayoutPage)
+            Dim paper = If(Document.Sections(0).Page.PaperKind = DevExpress.Drawing.Printing.DXPaperKind.A4, New SizeF(595.3F, 841.9F), New SizeF(612, 792))
+            Dim key = Text & Font.ToString() & paper.ToString()
+            If key = layoutKey Then Return pages
+            pages = New List(Of LayoutPage)
+            Dim rows As New List(Of LayoutRow)
+            Using bitmap As New Bitmap(1, 1), graphics = System.Drawing.Graphics.FromImage(bitmap)
+                graphics.PageUnit = GraphicsUnit.Point
+                Dim rowsPerPage = Math.Max(1, CInt(Math.Floor((paper.Height - 144) / Font.GetHeight(graphics))))
+                Dim start = 0
+                For Each paragraph In Text.Split(ChrW(10))
+                    Dim rowStart = start, x = 0F
+                    For Each word As Match In Regex.Matches(paragraph, "\S+\s*|\s+")
+                        If Not widths.ContainsKey(word.Value) Then widths(word.Value) = graphics.MeasureString(word.Value, Font, PointF.Empty, StringFormat.GenericTypographic).Width
+                        If x > 0 AndAlso x + widths(word.Value) > paper.Width - 144 Then
+                            rows.Add(New LayoutRow(rowStart, start + word.Index - rowStart))
+                            rowStart = start + word.Index
+                            x = 0
+                        End If
+                        x += widths(word.Value)
+                    Next
+                    rows.Add(New LayoutRow(rowStart, start + paragraph.Length + 1 - rowStart))
+                    start += paragraph.Length + 1
+                Next
+                For first = 0 To rows.Count - 1 Step rowsPerPage
+                    pages.Add(New LayoutPage(rows.Skip(first).Take(rowsPerPage).ToList()))
+                Next
+            End Using
+            If widths.Count > 10000 Then widths.Clear()
+            layoutKey = key
+            Return pages
+        End Function
+
+        Private Shared Function ReadBody(fileName As String, format As DocumentFormat) As String
+            Select Case format
+                Case DocumentFormat.OpenXml
+                    Using stream = File.OpenRead(fileName)
+                        Return String.Join(vbLf, New XWPFDocument(stream).Paragraphs.Select(Function(p) p.Text))
+                    End Using
+                Case DocumentFormat.OpenDocument
+                    Using zip = ZipFile.OpenRead(fileName)
+                        Dim content = XDocument.Load(zip.GetEntry("content.xml").Open())
+                        Return String.Join(vbLf, content.Descendants().Where(Function(e) e.Name = TextNs + "p" OrElse e.Name = TextNs + "h").Select(AddressOf OdfText))
+                    End Using
+                Case DocumentFormat.Doc
+                    If File.ReadAllText(fileName).StartsWith("{\rtf") Then Return File.ReadAllText(fileName)
+                    Return WordDocumentText(fileName)
+                Case Else
+                    Return File.ReadAllText(fileName)
+            End Select
+        End Function
+
+        Private Sub WriteBody(fileName As String, format As DocumentFormat)
+            Select Case format
+                Case DocumentFormat.OpenXml
+                    Dim docx As New XWPFDocument()
+                    For Each line In Text.Split(ChrW(10))
+                        Dim run = docx.CreateParagraph().CreateRun()
+                        run.SetText(line)
+                        run.FontFamily = Font.Name
+                        run.FontSize = Font.SizeInPoints
+                    Next
+                    Using stream = File.Create(fileName)
+                        docx.Write(stream)
+                    End Using
+                Case DocumentFormat.OpenDocument
+                    Dim office As XNamespace = "urn:oasis:names:tc:opendocument:xmlns:office:1.0"
+                    Dim content As New XDocument(New XElement(office + "document-content", New XAttribute(XNamespace.Xmlns + "office", office), New XAttribute(XNamespace.Xmlns + "text", TextNs), New XAttribute(office + "version", "1.2"),
+                        New XElement(office + "body", New XElement(office + "text", Text.Split(ChrW(10)).Select(AddressOf OdfParagraph)))))
+                    File.Delete(fileName)
+                    Using zip = ZipFile.Open(fileName, ZipArchiveMode.Create)
+                        WriteEntry(zip, "mimetype", "application/vnd.oasis.opendocument.text", CompressionLevel.NoCompression)
+                        WriteEntry(zip, "META-INF/manifest.xml", "<?xml version=""1.0"" encoding=""UTF-8""?><manifest:manifest xmlns:manifest=""urn:oasis:names:tc:opendocument:xmlns:manifest:1.0"" manifest:version=""1.2""><manifest:file-entry manifest:full-path=""/"" manifest:media-type=""application/vnd.oasis.opendocument.text""/><manifest:file-entry manifest:full-path=""content.xml"" manifest:media-type=""text/xml""/></manifest:manifest>", CompressionLevel.Optimal)
+                        WriteEntry(zip, "content.xml", "<?xml version=""1.0"" encoding=""UTF-8""?>" & content.ToString(SaveOptions.DisableFormatting), CompressionLevel.Optimal)
+                    End Using
+                Case Else
+                    File.WriteAllText(fileName, Rtf)
+            End Select
+        End Sub
+
+        Private Shared ReadOnly TextNs As XNamespace = "urn:oasis:names:tc:opendocument:xmlns:text:1.0"
+
+        Private Shared Sub WriteEntry(zip As ZipArchive, name As String, content As String, level As CompressionLevel)
+            Using writer As New StreamWriter(zip.CreateEntry(name, level).Open(), New UTF8Encoding(False))
+                writer.Write(content)
+            End Using
+        End Sub
+
+        Private Shared Function OdfText(element As XElement) As String
+            Return String.Concat(element.Nodes().Select(Function(node)
+                                                            If TypeOf node Is XText Then Return CType(node, XText).Value
+                                                            Dim child = CType(node, XElement)
+                                                            Select Case child.Name.LocalName
+                                                                Case "s" : Return Space(If(CType(child.Attribute(TextNs + "c"), Integer?), 1))
+                                                                Case "tab" : Return vbTab
+                                                                Case "line-break" : Return vbLf
+                                                                Case "note", "annotation" : Return ""
+                                                                Case Else : Return OdfText(child)
+                                                            End Select
+                                                        End Function))
+        End Function
+
+        Private Shared Function OdfParagraph(line As String) As XElement
+            Return New XElement(TextNs + "p", Regex.Split(line, "( {2,}|\t)").Select(Function(part) As Object
+                                                                                       If part = vbTab Then Return New XElement(TextNs + "tab")
+                                                                                       If part.Length > 1 AndAlso part.Trim() = "" Then Return {New XText(" "), New XElement(TextNs + "s", New XAttribute(TextNs + "c", part.Length - 1))}
+                                                                                       Return New XText(part)
+                                                                                   End Function))
+        End Function
+
+        ' The main text of a Word 97-2003 file: the pieces listed in the table stream's piece table (Clx).
+        Private Shared Function WordDocumentText(fileName As String) As String
+            Using root = RootStorage.OpenRead(fileName)
+                Dim word = ReadStream(root.OpenStream("WordDocument"))
+                Dim table = ReadStream(root.OpenStream(If((BitConverter.ToUInt16(word, 10) And &H200) <> 0, "1Table", "0Table")))
+                Dim position = 34 + BitConverter.ToUInt16(word, 32) * 2
+                Dim textLength = BitConverter.ToInt32(word, position + 14)
+                position += 4 + BitConverter.ToUInt16(word, position) * 4
+                Dim clx = BitConverter.ToInt32(word, position + 264)
+                While table(clx) = 1
+                    clx += 3 + BitConverter.ToInt16(table, clx + 1)
+                End While
+                Dim count = (BitConverter.ToInt32(table, clx + 1) - 4) \ 12
+                Dim text As New StringBuilder
+                For piece = 0 To count - 1
+                    Dim length = BitConverter.ToInt32(table, clx + 9 + piece * 4) - BitConverter.ToInt32(table, clx + 5 + piece * 4)
+                    Dim fc = BitConverter.ToInt32(table, clx + 5 + (count + 1) * 4 + piece * 8 + 2)
+                    If (fc And &H40000000) <> 0 Then
+                        text.Append(Encoding.GetEncoding(1252).GetString(word, (fc And &H3FFFFFFF) \ 2, length))
+                    Else
+                        text.Append(Encoding.Unicode.GetString(word, fc, length * 2))
+                    End If
+                Next
+                Dim body = text.ToString(0, Math.Min(textLength, text.Length)).Replace(vbCr, vbLf).Replace(vbVerticalTab, vbLf).Replace(ChrW(7), vbTab)
+                Return Regex.Replace(body, "\u0013[^\u0013\u0014\u0015]*\u0014?|[\u0000-\u0008\u000C\u000E-\u001F]", "").TrimEnd(ChrW(10))
+            End Using
+        End Function
+
+        Private Shared Function ReadStream(stream As Stream) As Byte()
+            Using stream
+                Dim memory As New MemoryStream
+                stream.CopyTo(memory)
+                Return memory.ToArray()
+            End Using
+        End Function
+    End Class
+End Namespace
+
+Namespace DevExpress.XtraRichEdit.API.Native
+    Public Enum CompatibilityMode
+        Word2003
+        Word2007
+        Word2010
+        Word2013
+    End Enum
+
+    Public Class CompatibilitySettings
+        Public Property CompatibilityMode As CompatibilityMode = CompatibilityMode.Word2013
+    End Class
+
+    Public Class SectionPage
+        Friend Owner As Document
+        Public Property PaperKind As DevExpress.Drawing.Printing.DXPaperKind = DevExpress.Drawing.Printing.DXPaperKind.Letter
+    End Class
+
+    Public Class Section
+        Public ReadOnly Property Page As New SectionPage
+    End Class
+
+    Public Class DocumentPosition
+        Private ReadOnly position As Integer
+        Friend Sub New(position As Integer)
+            Me.position = position
+        End Sub
+        Public Function ToInt() As Integer
+            Return position
+        End Function
+    End Class
+
+    Public Class DocumentRange
+    End Class
+
+    Public Class CharacterProperties
+        Private ReadOnly owner As DevExpress.XtraRichEdit.RichEditControl
+        Private _fontName As String = "Calibri"
+        Private _fontSize As Single = 11
+        Private _foreColor As Color = Color.Black
+        Public Property Language As DevExpress.XtraRichEdit.Model.LangInfo
+
+        Friend Sub New(owner As DevExpress.XtraRichEdit.RichEditControl)
+            Me.owner = owner
+        End Sub
+
+        Public Property FontName As String
+            Get
+                Return _fontName
+            End Get
+            Set(value As String)
+                _fontName = value
+                owner?.ApplyDefaults()
+            End Set
+        End Property
+
+        Public Property FontSize As Single
+            Get
+                Return _fontSize
+            End Get
+            Set(value As Single)
+                _fontSize = value
+                owner?.ApplyDefaults()
+            End Set
+        End Property
+
+        Public Property ForeColor As Color
+            Get
+                Return _foreColor
+            End Get
+            Set(value As Color)
+                _foreColor = value
+                owner?.ApplyDefaults()
+            End Set
+        End Property
+    End Class
+
+    Public Class Document
+        Private ReadOnly owner As DevExpress.XtraRichEdit.RichEditControl
+        Public ReadOnly Property Sections As New List(Of Section) From {New Section}
+        Public ReadOnly Property DefaultCharacterProperties As CharacterProperties
+        Public ReadOnly Property CompatibilitySettings As New CompatibilitySettings
+        Public ReadOnly Property Range As New DocumentRange
+
+        Friend Sub New(owner As DevExpress.XtraRichEdit.RichEditControl)
+            Me.owner = owner
+            DefaultCharacterProperties = New CharacterProperties(owner)
+        End Sub
+
+        Friend ReadOnly Property Text As String
+            Get
+                Return owner.Text
+            End Get
+        End Property
+
+        Public ReadOnly Property CaretPosition As DocumentPosition
+            Get
+                Return New DocumentPosition(owner.SelectionStart)
+            End Get
+        End Property
+
+        Public Sub SetPageBackground(color As Color, showPageBackground As Boolean)
+            owner.BackColor = color
+        End Sub
+
+        Public Function BeginUpdateCharacters(range As DocumentRange) As CharacterProperties
+            Return New CharacterProperties(Nothing)
+        End Function
+
+        Public Sub EndUpdateCharacters(properties As CharacterProperties)
+        End Sub
+    End Class
+
+    Public MustInherit Class DocumentElementBase
+        Public MustOverride Sub Accept(visitor As DocumentVisitorBase)
+    End Class
+
+    Public Class DocumentText
+        Inherits DocumentElementBase
+        Public ReadOnly Property Text As String
+        Friend Sub New(text As String)
+            Me.Text = text
+        End Sub
+        Public Overrides Sub Accept(visitor As DocumentVisitorBase)
+            visitor.Visit(Me)
+        End Sub
+    End Class
+
+    Public Class DocumentParagraphEnd
+        Inherits DocumentElementBase
+        Public Overrides Sub Accept(visitor As DocumentVisitorBase)
+            visitor.Visit(Me)
+        End Sub
+    End Class
+
+    Public MustInherit Class DocumentVisitorBase
+        Public Overridable Sub Visit(text As DocumentText)
+        End Sub
+        Public Overridable Sub Visit(paragraphEnd As DocumentParagraphEnd)
+        End Sub
+    End Class
+
+    ' Walks the document as text runs, one per paragraph, each followed by its paragraph end.
+    Public Class DocumentIterator
+        Private ReadOnly elements As New List(Of DocumentElementBase)
+        Private index As Integer = -1
+
+        Public Sub New(document As Document, visitSubDocuments As Boolean)
+            For Each paragraph In document.Text.Split(ChrW(10))
+                If paragraph <> "" Then elements.Add(New DocumentText(paragraph))
+                elements.Add(New DocumentParagraphEnd)
+            Next
+        End Sub
+
+        Public ReadOnly Property Current As DocumentElementBase
+            Get
+                Return elements(index)
+            End Get
+        End Property
+
+        Public Function MoveNext() As Boolean
+            index += 1
+            Return index < elements.Count
+        End Function
+    End Class
+End Namespace
+
+Namespace DevExpress.XtraRichEdit.API.Layout
+    Public Class FixedRange
+        Public ReadOnly Property Start As Integer
+        Public ReadOnly Property Length As Integer
+        Public Sub New(start As Integer, length As Integer)
+            Me.Start = start
+            Me.Length = length
+        End Sub
+    End Class
+
+    Public MustInherit Class LayoutElement
+    End Class
+
+    ' A laid-out line; its range takes in the paragraph mark on a paragraph's last row.
+    Public Class LayoutRow
+        Inherits LayoutElement
+        Public ReadOnly Property Range As FixedRange
+        Friend Sub New(start As Integer, length As Integer)
+            Range = New FixedRange(start, length)
+        End Sub
+    End Class
+
+    Public Class LayoutPage
+        Inherits LayoutElement
+        Public ReadOnly Property Rows As List(Of LayoutRow)
+        Friend Sub New(rows As List(Of LayoutRow))
+            Me.Rows = rows
+        End Sub
+    End Class
+
+    Public MustInherit Class LayoutVisitor
+        Public Sub Visit(element As LayoutElement)
+            If TypeOf element Is LayoutPage Then VisitPage(CType(element, LayoutPage)) Else VisitRow(CType(element, LayoutRow))
+        End Sub
+        Protected Overridable Sub VisitPage(page As LayoutPage)
+            page.Rows.ForEach(AddressOf Visit)
+        End Sub
+        Protected Overridable Sub VisitRow(row As LayoutRow)
+        End Sub
+    End Class
+End Namespace
