@@ -1,34 +1,245 @@
-' Stand-in for the DevExpress spreadsheet library (placeholder until the Spreadsheet page is done).
+' Stand-in for the DevExpress spreadsheet library (DevExpress.Spreadsheet, DevExpress.XtraSpreadsheet):
+' a DataGridView over an NPOI workbook.
+Imports DevExpress.Spreadsheet
+Imports NPOI.SS.UserModel
+Imports NPOI.SS.Util
+Imports NPOI.HSSF.UserModel
+Imports NPOI.XSSF.UserModel
+
 Namespace DevExpress.Spreadsheet
     Public Enum DocumentFormat
         Xls
         OpenXml
         Csv
     End Enum
+
     Public Enum BuiltInStyleId
         Normal
     End Enum
+
+    Public Class Workbook
+        Private ReadOnly Control As XtraSpreadsheet.SpreadsheetControl
+
+        Friend Sub New(control As XtraSpreadsheet.SpreadsheetControl)
+            Me.Control = control
+        End Sub
+
+        Public ReadOnly Property Styles(id As BuiltInStyleId) As Style
+            Get
+                Return New Style With {.Font = New SpreadsheetFont(Control)}
+            End Get
+        End Property
+    End Class
+
+    Public Class Style
+        Public Property Font As SpreadsheetFont
+    End Class
+
+    ''' <summary>The Normal style's font is the workbook's font 0.</summary>
+    Public Class SpreadsheetFont
+        Private ReadOnly Control As XtraSpreadsheet.SpreadsheetControl
+
+        Friend Sub New(control As XtraSpreadsheet.SpreadsheetControl)
+            Me.Control = control
+        End Sub
+
+        Public Property Name As String
+            Get
+                Return Control.Book.GetFontAt(0).FontName
+            End Get
+            Set(value As String)
+                Control.Book.GetFontAt(0).FontName = value
+                Control.ShowFont()
+            End Set
+        End Property
+
+        Public Property Size As Double
+            Get
+                Return Control.Book.GetFontAt(0).FontHeightInPoints
+            End Get
+            Set(value As Double)
+                Control.Book.GetFontAt(0).FontHeightInPoints = value
+                Control.ShowFont()
+            End Set
+        End Property
+    End Class
 End Namespace
 
 Namespace DevExpress.XtraSpreadsheet
     Public Enum CellEditorEnterValueMode
         [Default]
     End Enum
+
+    ''' <summary>
+    ''' Shows the active sheet of the workbook; the box in the top left corner picks the sheet. Cells
+    ''' are read from and typed into the workbook itself.
+    ''' </summary>
     Public Class SpreadsheetControl
         Inherits DataGridView
+
+        Friend Book As IWorkbook
+        Private FileName As String
+        Private Format As DocumentFormat
+        Private Evaluator As IFormulaEvaluator
+        Private WithEvents SheetBox As New ComboBox With {.DropDownStyle = ComboBoxStyle.DropDownList, .DropDownWidth = 160}
+
         Public Property Modified As Boolean
-        Public Sub LoadDocument(path As String, format As DevExpress.Spreadsheet.DocumentFormat)
+        Public ReadOnly Property Document As New Workbook(Me)
+
+        Public Sub New()
+            VirtualMode = True
+            AllowUserToAddRows = False
+            RowHeadersWidth = 80
+            SheetBox.Width = RowHeadersWidth
+            Controls.Add(SheetBox)
+            Book = New XSSFWorkbook()
+            Book.CreateSheet("Sheet1")
+            ShowBook()
         End Sub
+
+        Private ReadOnly Property Sheet As ISheet
+            Get
+                Return Book.GetSheetAt(Book.ActiveSheetIndex)
+            End Get
+        End Property
+
+        Public Sub LoadDocument(path As String, format As DocumentFormat)
+            If format = DocumentFormat.Csv Then
+                ' A CSV file has no fonts, so the cells keep the current one.
+                Dim font = Book.GetFontAt(0)
+                Book = New XSSFWorkbook()
+                Book.GetFontAt(0).FontName = font.FontName
+                Book.GetFontAt(0).FontHeightInPoints = font.FontHeightInPoints
+                Dim csvSheet = Book.CreateSheet("Sheet1")
+                Using parser As New FileIO.TextFieldParser(path) With {.Delimiters = {","}}
+                    Do Until parser.EndOfData
+                        Dim row = csvSheet.CreateRow(csvSheet.PhysicalNumberOfRows)
+                        Dim fields = parser.ReadFields()
+                        For column = 0 To fields.Length - 1
+                            Put(row, column, fields(column))
+                        Next
+                    Loop
+                End Using
+            Else
+                Using stream = File.OpenRead(path)
+                    Book = If(format = DocumentFormat.Xls, New HSSFWorkbook(stream), New XSSFWorkbook(stream))
+                End Using
+            End If
+            FileName = path
+            Me.Format = format
+            ShowBook()
+        End Sub
+
+        Friend Sub SaveDocument()
+            If FileName Is Nothing Then
+                Using dialog As New SaveFileDialog With {.Filter = "Excel Workbook (*.xlsx)|*.xlsx|CSV (Comma delimited) (*.csv)|*.csv"}
+                    If dialog.ShowDialog() <> DialogResult.OK Then Return
+                    FileName = dialog.FileName
+                    Format = If(dialog.FilterIndex = 2, DocumentFormat.Csv, DocumentFormat.OpenXml)
+                End Using
+            End If
+            If Format = DocumentFormat.Csv Then
+                Dim formatter As New DataFormatter()
+                Dim lines As New List(Of String)
+                For Each row As IRow In Book.GetSheetAt(0)
+                    Do While lines.Count < row.RowNum
+                        lines.Add("")
+                    Loop
+                    Dim fields As New List(Of String)
+                    For column = 0 To row.LastCellNum - 1
+                        Dim text = formatter.FormatCellValue(row.GetCell(column), Evaluator)
+                        fields.Add(If(text.IndexOfAny({","c, """"c, ControlChars.Cr, ControlChars.Lf}) < 0, text, """" & text.Replace("""", """""") & """"))
+                    Next
+                    lines.Add(String.Join(",", fields))
+                Next
+                File.WriteAllLines(FileName, lines)
+            Else
+                Using stream = File.Create(FileName)
+                    Book.Write(stream)
+                End Using
+            End If
+            Modified = False
+        End Sub
+
         Public Sub CloseCellEditor(mode As CellEditorEnterValueMode)
+            EndEdit()
+        End Sub
+
+        Private Sub ShowBook()
+            Evaluator = Book.GetCreationHelper().CreateFormulaEvaluator()
+            SheetBox.Items.Clear()
+            For index = 0 To Book.NumberOfSheets - 1
+                SheetBox.Items.Add(Book.GetSheetName(index))
+            Next
+            SheetBox.SelectedIndex = Book.ActiveSheetIndex
+            ShowFont()
+            Modified = False
+        End Sub
+
+        Private Sub SheetBox_SelectedIndexChanged(sender As Object, e As EventArgs) Handles SheetBox.SelectedIndexChanged
+            Book.SetActiveSheet(SheetBox.SelectedIndex)
+            Dim columns = 26
+            For Each row As IRow In Sheet
+                columns = Math.Max(columns, row.LastCellNum + 1)
+            Next
+            RowCount = 0
+            ColumnCount = columns
+            RowCount = Sheet.LastRowNum + 100
+            For Each column As DataGridViewColumn In Me.Columns
+                column.HeaderText = CellReference.ConvertNumToColString(column.Index)
+                column.SortMode = DataGridViewColumnSortMode.NotSortable
+            Next
+            For Each row As DataGridViewRow In Rows
+                row.HeaderCell.Value = (row.Index + 1).ToString()
+            Next
+        End Sub
+
+        Friend Sub ShowFont()
+            Dim font = Book.GetFontAt(0)
+            DefaultCellStyle.Font = New Font(font.FontName, CSng(font.FontHeightInPoints))
+        End Sub
+
+        Protected Overrides Sub OnCellValueNeeded(e As DataGridViewCellValueEventArgs)
+            Dim row = Sheet.GetRow(e.RowIndex)
+            If row IsNot Nothing Then e.Value = New DataFormatter().FormatCellValue(row.GetCell(e.ColumnIndex), Evaluator)
+            MyBase.OnCellValueNeeded(e)
+        End Sub
+
+        Protected Overrides Sub OnCellValuePushed(e As DataGridViewCellValueEventArgs)
+            Put(If(Sheet.GetRow(e.RowIndex), Sheet.CreateRow(e.RowIndex)), e.ColumnIndex, If(e.Value, "").ToString())
+            Evaluator.ClearAllCachedResultValues()
+            Sheet.ForceFormulaRecalculation = True
+            Modified = True
+            MyBase.OnCellValuePushed(e)
+        End Sub
+
+        ''' <summary>A number is stored as a number, "=..." as a formula, anything else as text.</summary>
+        Private Shared Sub Put(row As IRow, column As Integer, text As String)
+            Dim cell = If(row.GetCell(column), row.CreateCell(column))
+            Dim number As Double
+            cell.SetCellType(CellType.Blank)
+            If text.StartsWith("=") Then
+                cell.SetCellFormula(text.Substring(1))
+            ElseIf Double.TryParse(text, number) Then
+                cell.SetCellValue(number)
+            ElseIf text <> "" Then
+                cell.SetCellValue(text)
+            End If
         End Sub
     End Class
 End Namespace
 
 Namespace DevExpress.XtraSpreadsheet.Commands
     Public Class SaveDocumentCommand
+        Private ReadOnly Control As SpreadsheetControl
+
         Public Sub New(control As SpreadsheetControl)
+            Me.Control = control
         End Sub
+
+        ''' <summary>Saves to the loaded file in its own format, or asks for a file.</summary>
         Public Sub Execute()
+            Control.SaveDocument()
         End Sub
     End Class
 End Namespace
