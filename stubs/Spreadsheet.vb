@@ -81,6 +81,7 @@ Namespace DevExpress.XtraSpreadsheet
         Private FileName As String
         Private Format As DocumentFormat
         Private Evaluator As IFormulaEvaluator
+        Private ReadOnly Formatter As New DataFormatter()
         Private WithEvents SheetBox As New ComboBox With {.DropDownStyle = ComboBoxStyle.DropDownList, .DropDownWidth = 160}
 
         Public Property Modified As Boolean
@@ -139,17 +140,14 @@ Namespace DevExpress.XtraSpreadsheet
                 End Using
             End If
             If Format = DocumentFormat.Csv Then
-                Dim formatter As New DataFormatter()
+                ' Every row gets the sheet's width in fields, so an empty row is not an empty line.
+                Dim csvSheet = Book.GetSheetAt(0)
                 Dim lines As New List(Of String)
-                For Each row As IRow In Book.GetSheetAt(0)
-                    Do While lines.Count < row.RowNum
-                        lines.Add("")
-                    Loop
-                    Dim fields As New List(Of String)
-                    For column = 0 To row.LastCellNum - 1
-                        Dim text = formatter.FormatCellValue(row.GetCell(column), Evaluator)
-                        fields.Add(If(text.IndexOfAny({","c, """"c, ControlChars.Cr, ControlChars.Lf}) < 0, text, """" & text.Replace("""", """""") & """"))
-                    Next
+                For index = 0 To csvSheet.LastRowNum
+                    Dim row = csvSheet.GetRow(index)
+                    Dim fields = From column In Enumerable.Range(0, Math.Max(1, Width(csvSheet)))
+                                 Select text = Formatter.FormatCellValue(row?.GetCell(column), Evaluator)
+                                 Select If(text.IndexOfAny({","c, """"c, ControlChars.Cr, ControlChars.Lf}) < 0, text, """" & text.Replace("""", """""") & """")
                     lines.Add(String.Join(",", fields))
                 Next
                 File.WriteAllLines(FileName, lines)
@@ -178,12 +176,8 @@ Namespace DevExpress.XtraSpreadsheet
 
         Private Sub SheetBox_SelectedIndexChanged(sender As Object, e As EventArgs) Handles SheetBox.SelectedIndexChanged
             Book.SetActiveSheet(SheetBox.SelectedIndex)
-            Dim columns = 26
-            For Each row As IRow In Sheet
-                columns = Math.Max(columns, row.LastCellNum + 1)
-            Next
             RowCount = 0
-            ColumnCount = columns
+            ColumnCount = Math.Max(26, Width(Sheet) + 1)
             RowCount = Sheet.LastRowNum + 100
             For Each column As DataGridViewColumn In Me.Columns
                 column.HeaderText = CellReference.ConvertNumToColString(column.Index)
@@ -194,6 +188,10 @@ Namespace DevExpress.XtraSpreadsheet
             Next
         End Sub
 
+        Private Shared Function Width(sheet As ISheet) As Integer
+            Return sheet.Cast(Of IRow).Select(Function(row) CInt(row.LastCellNum)).DefaultIfEmpty().Max()
+        End Function
+
         Friend Sub ShowFont()
             Dim font = Book.GetFontAt(0)
             DefaultCellStyle.Font = New Font(font.FontName, CSng(font.FontHeightInPoints))
@@ -201,7 +199,7 @@ Namespace DevExpress.XtraSpreadsheet
 
         Protected Overrides Sub OnCellValueNeeded(e As DataGridViewCellValueEventArgs)
             Dim row = Sheet.GetRow(e.RowIndex)
-            If row IsNot Nothing Then e.Value = New DataFormatter().FormatCellValue(row.GetCell(e.ColumnIndex), Evaluator)
+            If row IsNot Nothing Then e.Value = Formatter.FormatCellValue(row.GetCell(e.ColumnIndex), Evaluator)
             MyBase.OnCellValueNeeded(e)
         End Sub
 
@@ -217,10 +215,12 @@ Namespace DevExpress.XtraSpreadsheet
         Private Shared Sub Put(row As IRow, column As Integer, text As String)
             Dim cell = If(row.GetCell(column), row.CreateCell(column))
             Dim number As Double
-            cell.SetCellType(CellType.Blank)
             If text.StartsWith("=") Then
                 cell.SetCellFormula(text.Substring(1))
-            ElseIf Double.TryParse(text, number) Then
+                Return
+            End If
+            cell.SetCellType(CellType.Blank)
+            If Double.TryParse(text, number) Then
                 cell.SetCellValue(number)
             ElseIf text <> "" Then
                 cell.SetCellValue(text)
