@@ -135,6 +135,7 @@ Namespace DevExpress.XtraBars.Ribbon
         Inherits Panel
         Private ReadOnly pageCaptions As New Label With {.Dock = DockStyle.Top, .Height = 22, .Padding = New Padding(6, 4, 0, 0)}
         Private ReadOnly pageArea As New Panel With {.Dock = DockStyle.Top, .AutoSize = True, .AutoSizeMode = AutoSizeMode.GrowAndShrink}
+        Private ReadOnly ribbonPages As New List(Of RibbonPage)
         Private _minimized As Boolean
         Private _toolbarLocation As RibbonQuickAccessToolbarLocation
         Public ReadOnly Property Pages As RibbonPageCollection
@@ -160,8 +161,14 @@ Namespace DevExpress.XtraBars.Ribbon
         End Sub
 
         Friend Sub AddPage(page As RibbonPage)
-            pageCaptions.Text &= page.Text & "    "
             pageArea.Controls.Add(page.Content)
+            pageArea.Controls.SetChildIndex(page.Content, 0)
+            ribbonPages.Add(page)
+        End Sub
+
+        Protected Overrides Sub OnLayout(e As LayoutEventArgs)
+            pageCaptions.Text = String.Join("    ", ribbonPages.Select(Function(page) page.Text))
+            MyBase.OnLayout(e)
         End Sub
 
         Public Property Minimized As Boolean
