@@ -1,8 +1,10 @@
 Public Class XtraUserControl_PDF
-    Inherits DevExpress.XtraEditors.XtraUserControl
-
+#Region "Singleton"
     Private Shared _instance As XtraUserControl_PDF
-    Public Shared ReadOnly Property Instance As XtraUserControl_PDF
+    ''' <summary>
+    ''' Every caller shares one page, created on first access, so the last loaded document stays shown.
+    ''' </summary>
+    Public Shared ReadOnly Property Instance() As XtraUserControl_PDF
         Get
             If _instance Is Nothing Then
                 _instance = New XtraUserControl_PDF()
@@ -11,6 +13,5 @@ Public Class XtraUserControl_PDF
         End Get
     End Property
 
-    Friend WithEvents PdfViewer1 As New DevExpress.XtraPdfViewer.PdfViewer
-
+#End Region
 End Class
