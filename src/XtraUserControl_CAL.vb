@@ -1,16 +1,33 @@
-Public Class XtraUserControl_CAL
-    Inherits DevExpress.XtraEditors.XtraUserControl
+Imports DevExpress.XtraScheduler
 
+Public Class XtraUserControl_CAL
     Private Shared _instance As XtraUserControl_CAL
-    Public Shared ReadOnly Property Instance As XtraUserControl_CAL
+
+    ''' <summary>
+    ''' Created on first access and reused; a new one replaces it after the main window disposed it.
+    ''' </summary>
+    Public Shared ReadOnly Property Instance() As XtraUserControl_CAL
         Get
-            If _instance Is Nothing Then
-                _instance = New XtraUserControl_CAL()
+            If _instance Is Nothing OrElse _instance.IsDisposed Then
+                _instance = New XtraUserControl_CAL
             End If
             Return _instance
         End Get
     End Property
 
-    Friend WithEvents SchedulerStorage1 As New DevExpress.XtraScheduler.SchedulerStorage
+    ''' <summary>
+    ''' Set by any added, changed or deleted appointment; Form1 then asks to save on closing.
+    ''' Loading the default calendar leaves it unset.
+    ''' </summary>
     Public CalendarNeedsSaving As Boolean
+
+    Private Sub XtraUserControl_CAL_Load(sender As Object, e As EventArgs) Handles MyBase.Load
+        If IO.File.Exists(My.Settings.DefaultCalendarFile) Then
+            SchedulerStorage1.Appointments.LoadFromXml(My.Settings.DefaultCalendarFile)
+        End If
+    End Sub
+
+    Private Sub SchedulerStorage1_AppointmentsChanged(sender As Object, e As PersistentObjectsEventArgs) Handles SchedulerStorage1.AppointmentsInserted, SchedulerStorage1.AppointmentsChanged, SchedulerStorage1.AppointmentsDeleted
+        CalendarNeedsSaving = True
+    End Sub
 End Class
