@@ -18,8 +18,7 @@ Public Class PdfViewerTests
 
     <Fact>
     Public Sub PdfViewerShowsEachPageAndKeepsTheLastDocument()
-        Dim f As New Form1()
-        f.Show()
+        Dim f As Form1 = ShownForm1()
         Dim page = XtraUserControl_PDF.Instance
         f.NavBarItem_PDFViewer.Links(0).PerformClick()
         page.PdfViewer1.LoadDocument(MakePdf("two-pages.pdf", "Alpha on page one", "Bravo on page two"))
