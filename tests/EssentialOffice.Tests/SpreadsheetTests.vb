@@ -31,8 +31,7 @@ Public Class SpreadsheetTests
 
     ''' <summary>Shows the Spreadsheet page and loads the file as Form1 does for one on the command line.</summary>
     Private Function Open(target As String, format As DocumentFormat) As Form1
-        Dim f As New Form1()
-        f.Show()
+        Dim f = ShownForm1()
         f.NavBarItem_Spreadsheet.Links(0).PerformClick()
         If target IsNot Nothing Then Sheet.LoadDocument(target, format)
         Return f
