@@ -179,10 +179,15 @@ Namespace DevExpress.XtraRichEdit
             Clear()
             If raiseInitializeDocumentEvent Then RaiseEvent InitializeDocument(Me, EventArgs.Empty)
             If isRtf Then Rtf = body Else Text = body
+            If isRtf AndAlso Text.EndsWith(vbLf) Then
+                [Select](TextLength - 1, 1)
+                SelectedText = ""
+            End If
             ClearUndo()
             replacing = False
             Modified = False
             OnTextChanged(EventArgs.Empty)
+            OnSelectionChanged(EventArgs.Empty)
             Return True
         End Function
 
