@@ -108,6 +108,7 @@ Namespace DevExpress.XtraRichEdit
         Private Const Filter As String = "Word 97-2003 Document (*.doc)|*.doc|Word Document (*.docx)|*.docx|Rich Text Format (*.rtf)|*.rtf|OpenDocument Text (*.odt)|*.odt"
         Private _activeViewType As RichEditViewType = RichEditViewType.PrintLayout
         Private replacing As Boolean
+        Private lastText As String = ""
         Private layoutKey As String
         Private pages As List(Of LayoutPage)
         Private ReadOnly widths As New Dictionary(Of String, Single)
@@ -185,15 +186,18 @@ Namespace DevExpress.XtraRichEdit
             End If
             ClearUndo()
             replacing = False
+            lastText = Text
             Modified = False
             OnTextChanged(EventArgs.Empty)
             OnSelectionChanged(EventArgs.Empty)
             Return True
         End Function
 
+        ' Modified is set by a change of the text itself, not by a change of its font or colour.
         Protected Overrides Sub OnTextChanged(e As EventArgs)
             If replacing Then Return
-            Modified = True
+            If Text <> lastText Then Modified = True
+            lastText = Text
             MyBase.OnTextChanged(e)
         End Sub
 
@@ -285,7 +289,7 @@ Namespace DevExpress.XtraRichEdit
                     End Using
                 Case DocumentFormat.OpenDocument
                     Using zip = ZipFile.OpenRead(fileName)
-                        Dim content = XDocument.Load(zip.GetEntry("content.xml").Open())
+                        Dim content = XDocument.Load(zip.GetEntry("content.xml").Open(), LoadOptions.PreserveWhitespace)
                         Return String.Join(vbLf, content.Descendants().Where(Function(e) e.Name = TextNs + "p" OrElse e.Name = TextNs + "h").Select(AddressOf OdfText))
                     End Using
                 Case DocumentFormat.Doc
@@ -334,7 +338,7 @@ Namespace DevExpress.XtraRichEdit
 
         Private Shared Function OdfText(element As XElement) As String
             Return String.Concat(element.Nodes().Select(Function(node)
-                                                            If TypeOf node Is XText Then Return CType(node, XText).Value
+                                                            If TypeOf node Is XText Then Return Regex.Replace(CType(node, XText).Value, "[ \t\r\n]+", " ")
                                                             Dim child = CType(node, XElement)
                                                             Select Case child.Name.LocalName
                                                                 Case "s" : Return Space(If(CType(child.Attribute(TextNs + "c"), Integer?), 1))
@@ -347,11 +351,19 @@ Namespace DevExpress.XtraRichEdit
         End Function
 
         Private Shared Function OdfParagraph(line As String) As XElement
-            Return New XElement(TextNs + "p", Regex.Split(line, "( {2,}|\t)").Select(Function(part) As Object
-                                                                                       If part = vbTab Then Return New XElement(TextNs + "tab")
-                                                                                       If part.Length > 1 AndAlso part.Trim() = "" Then Return {New XText(" "), New XElement(TextNs + "s", New XAttribute(TextNs + "c", part.Length - 1))}
-                                                                                       Return New XText(part)
-                                                                                   End Function))
+            Dim paragraph As New XElement(TextNs + "p"), position = 0
+            For Each part In Regex.Split(line, "( {2,}|^ |\t)")
+                If part = vbTab Then
+                    paragraph.Add(New XElement(TextNs + "tab"))
+                ElseIf part <> "" AndAlso part.Trim() = "" Then
+                    If position > 0 Then paragraph.Add(" ")
+                    paragraph.Add(New XElement(TextNs + "s", New XAttribute(TextNs + "c", part.Length - If(position > 0, 1, 0))))
+                Else
+                    paragraph.Add(part)
+                End If
+                position += part.Length
+            Next
+            Return paragraph
         End Function
 
         ' The main text of a Word 97-2003 file: the pieces listed in the table stream's piece table (Clx).
