@@ -1,10 +1,7 @@
 Imports DevExpress.XtraRichEdit.API.Layout
 Imports DevExpress.XtraRichEdit.API.Native
 
-''' <summary>
-''' Finds the caret on a laid-out page: RowIndex is its line on that page, from 1, and ColIndex its
-''' column in the line, from 0. IsFound stays False while the caret lies on none of the pages visited.
-''' </summary>
+''' <summary>Finds the caret on a page: RowIndex is its line on the page, from 1; ColIndex its column, from 0.</summary>
 Public Class CustomLayoutVisitor
     Inherits LayoutVisitor
 

@@ -1,9 +1,6 @@
 Imports DevExpress.XtraRichEdit.API.Native
 
-''' <summary>
-''' Counts the words of the document it visits: a word is a run of characters other than white space,
-''' and a paragraph end closes the current word.
-''' </summary>
+''' <summary>Counts words: runs of characters other than white space, closed by a paragraph end.</summary>
 Public Class StatisticsVisitor
     Inherits DocumentVisitorBase
 

@@ -39,16 +39,13 @@ Partial Class XtraUserControl_WP
         '
         'RibbonControl1
         '
-        Me.RibbonControl1.Location = New System.Drawing.Point(0, 0)
         Me.RibbonControl1.Name = "RibbonControl1"
         Me.RibbonControl1.Pages.Add(Me.RibbonPage1)
-        Me.RibbonControl1.Size = New System.Drawing.Size(772, 79)
         Me.RibbonControl1.Toolbar.ItemLinks.Add(Me.FileCloseButton_WordProcessor)
         '
         'FileCloseButton_WordProcessor
         '
         Me.FileCloseButton_WordProcessor.Caption = "Close"
-        Me.FileCloseButton_WordProcessor.Name = "FileCloseButton_WordProcessor"
         '
         'RibbonPage1
         '
@@ -58,14 +55,11 @@ Partial Class XtraUserControl_WP
         'RibbonPageGroup1
         '
         Me.RibbonPageGroup1.ItemLinks.Add(Me.FileCloseButton_WordProcessor)
-        Me.RibbonPageGroup1.Text = "Common"
         '
         'RichEditControl1
         '
         Me.RichEditControl1.Dock = System.Windows.Forms.DockStyle.Fill
-        Me.RichEditControl1.Location = New System.Drawing.Point(0, 79)
         Me.RichEditControl1.Name = "RichEditControl1"
-        Me.RichEditControl1.Size = New System.Drawing.Size(772, 590)
         Me.RichEditControl1.SpellChecker = Me.SpellChecker1
         Me.RichEditControl1.TabIndex = 0
         '
@@ -82,42 +76,27 @@ Partial Class XtraUserControl_WP
         Me.RibbonStatusBar1.ItemLinks.Add(Me.BarStaticItem_CapsLock)
         Me.RibbonStatusBar1.ItemLinks.Add(Me.BarStaticItem_NumLock)
         Me.RibbonStatusBar1.ItemLinks.Add(Me.BarStaticItem_Insert)
-        Me.RibbonStatusBar1.Location = New System.Drawing.Point(0, 669)
         Me.RibbonStatusBar1.Name = "RibbonStatusBar1"
-        Me.RibbonStatusBar1.Size = New System.Drawing.Size(772, 22)
         '
         'BarStaticItem_PageCount
         '
         Me.BarStaticItem_PageCount.Caption = "Page: 1/1"
-        Me.BarStaticItem_PageCount.Name = "BarStaticItem_PageCount"
         '
         'BarStaticItem_WordCount
         '
         Me.BarStaticItem_WordCount.Caption = "Words: 0"
-        Me.BarStaticItem_WordCount.Name = "BarStaticItem_WordCount"
         '
         'BarStaticItem_Line
         '
         Me.BarStaticItem_Line.Caption = "Line: 1"
-        Me.BarStaticItem_Line.Name = "BarStaticItem_Line"
         '
         'BarStaticItem_Column
         '
         Me.BarStaticItem_Column.Caption = "Column: 1"
-        Me.BarStaticItem_Column.Name = "BarStaticItem_Column"
-        '
-        'BarStaticItem_CapsLock
-        '
-        Me.BarStaticItem_CapsLock.Name = "BarStaticItem_CapsLock"
-        '
-        'BarStaticItem_NumLock
-        '
-        Me.BarStaticItem_NumLock.Name = "BarStaticItem_NumLock"
         '
         'BarStaticItem_Insert
         '
         Me.BarStaticItem_Insert.Caption = "INSERT"
-        Me.BarStaticItem_Insert.Name = "BarStaticItem_Insert"
         '
         'Timer1
         '

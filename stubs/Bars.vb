@@ -1,5 +1,5 @@
-' Stand-in for DevExpress.XtraBars (bar items, RibbonControl on Panel with ToolStrips, RibbonStatusBar on
-' StatusStrip) and the DevExpress.XtraRichEdit.UI ribbon items the project declares.
+' Stand-in for DevExpress.XtraBars: bar items, a RibbonControl on Panel with ToolStrips (quick access toolbar,
+' page captions, groups) and a RibbonStatusBar on StatusStrip; and the DevExpress.XtraRichEdit.UI items declared.
 Imports System.ComponentModel
 Imports DevExpress.Utils
 Imports DevExpress.XtraBars
@@ -8,20 +8,14 @@ Imports DevExpress.XtraBars.Ribbon
 Namespace DevExpress.XtraBars
     Public Class ItemClickEventArgs
         Inherits EventArgs
-        Public ReadOnly Property Item As BarItem
-        Public Sub New(item As BarItem)
-            Me.Item = item
-        End Sub
     End Class
 
-    Public Delegate Sub ItemClickEventHandler(sender As Object, e As ItemClickEventArgs)
-
+    ' Each link of the item is a ToolStripItem showing its Caption.
     Public Class BarItem
         Inherits Component
         Private ReadOnly links As New List(Of ToolStripItem)
-        Private _caption As String = ""
-        Public Property Name As String
-        Public Event ItemClick As ItemClickEventHandler
+        Private _caption As String
+        Public Event ItemClick As EventHandler(Of ItemClickEventArgs)
 
         Public Property Caption As String
             Get
@@ -34,15 +28,11 @@ Namespace DevExpress.XtraBars
         End Property
 
         Public Sub PerformClick()
-            RaiseEvent ItemClick(Me, New ItemClickEventArgs(Me))
+            RaiseEvent ItemClick(Me, New ItemClickEventArgs)
         End Sub
 
-        Friend Overridable Function CreateLink() As ToolStripItem
-            Return New ToolStripStatusLabel(Caption)
-        End Function
-
         Friend Function AddLink() As ToolStripItem
-            Dim link = CreateLink()
+            Dim link As ToolStripItem = If(TypeOf Me Is BarStaticItem, New ToolStripStatusLabel(Caption), New ToolStripButton(Caption, Nothing, Sub() PerformClick()))
             links.Add(link)
             Return link
         End Function
@@ -54,9 +44,6 @@ Namespace DevExpress.XtraBars
 
     Public Class BarButtonItem
         Inherits BarItem
-        Friend Overrides Function CreateLink() As ToolStripItem
-            Return New ToolStripButton(Caption, Nothing, Sub() PerformClick())
-        End Function
     End Class
 
     Public Class BarItemLinkCollection
@@ -73,14 +60,11 @@ End Namespace
 Namespace DevExpress.XtraBars.Ribbon
     Public Enum RibbonQuickAccessToolbarLocation
         [Default]
-        Above
-        Below
-        Hidden
+        Hidden = 3
     End Enum
 
     Public Enum RibbonControlStyle
-        [Default] = 0
-        Office2019 = 9
+        [Default]
     End Enum
 
     Public Class RibbonOptionsTouch
@@ -92,53 +76,30 @@ Namespace DevExpress.XtraBars.Ribbon
     End Class
 
     Public Class RibbonQuickAccessToolbar
-        Friend ReadOnly Strip As New ToolStrip With {.Dock = DockStyle.Top, .GripStyle = ToolStripGripStyle.Hidden}
+        Friend ReadOnly Strip As New ToolStrip With {.Dock = DockStyle.Top}
         Public ReadOnly Property ItemLinks As New BarItemLinkCollection(Strip)
     End Class
 
     Public Class RibbonPageGroup
         Inherits Component
-        Friend ReadOnly Strip As New ToolStrip With {.GripStyle = ToolStripGripStyle.Hidden}
-        Public Property Text As String
+        Friend ReadOnly Strip As New ToolStrip
         Public ReadOnly Property ItemLinks As New BarItemLinkCollection(Strip)
     End Class
 
     Public Class RibbonPage
         Inherits Component
-        Friend ReadOnly Content As New FlowLayoutPanel With {.Dock = DockStyle.Top, .AutoSize = True}
         Public Property Text As String
-        Public ReadOnly Property Groups As New RibbonPageGroupCollection(Content)
+        Public ReadOnly Property Groups As New List(Of RibbonPageGroup)
     End Class
 
-    Public Class RibbonPageGroupCollection
-        Private ReadOnly content As Control
-        Friend Sub New(content As Control)
-            Me.content = content
-        End Sub
-        Public Sub Add(group As RibbonPageGroup)
-            content.Controls.Add(group.Strip)
-        End Sub
-    End Class
-
-    Public Class RibbonPageCollection
-        Private ReadOnly ribbon As RibbonControl
-        Friend Sub New(ribbon As RibbonControl)
-            Me.ribbon = ribbon
-        End Sub
-        Public Sub Add(page As RibbonPage)
-            ribbon.AddPage(page)
-        End Sub
-    End Class
-
-    ' The quick access toolbar, the page captions (a double-click minimizes) and the pages' groups.
+    ' A double-click on the page captions minimizes the ribbon; their menu shows or hides the quick access toolbar.
     Public Class RibbonControl
         Inherits Panel
-        Private ReadOnly pageCaptions As New Label With {.Dock = DockStyle.Top, .Height = 22, .Padding = New Padding(6, 4, 0, 0)}
-        Private ReadOnly pageArea As New Panel With {.Dock = DockStyle.Top, .AutoSize = True, .AutoSizeMode = AutoSizeMode.GrowAndShrink}
-        Private ReadOnly ribbonPages As New List(Of RibbonPage)
+        Private ReadOnly captions As New Label With {.Dock = DockStyle.Top, .Height = 22, .Padding = New Padding(6, 4, 0, 0)}
+        Private ReadOnly groups As New FlowLayoutPanel With {.Dock = DockStyle.Top, .AutoSize = True}
         Private _minimized As Boolean
         Private _toolbarLocation As RibbonQuickAccessToolbarLocation
-        Public ReadOnly Property Pages As RibbonPageCollection
+        Public ReadOnly Property Pages As New List(Of RibbonPage)
         Public ReadOnly Property Toolbar As New RibbonQuickAccessToolbar
         Public ReadOnly Property OptionsTouch As New RibbonOptionsTouch
         Public ReadOnly Property OptionsExpandCollapseMenu As New RibbonExpandCollapseMenuOptions
@@ -149,26 +110,19 @@ Namespace DevExpress.XtraBars.Ribbon
         Public Event ToolbarLocationChanged As EventHandler
 
         Public Sub New()
-            Pages = New RibbonPageCollection(Me)
             Dock = DockStyle.Top
             AutoSize = True
             AutoSizeMode = AutoSizeMode.GrowAndShrink
-            Controls.AddRange({pageArea, pageCaptions, Toolbar.Strip})
-            AddHandler pageCaptions.DoubleClick, Sub() Minimized = Not Minimized
-            pageCaptions.ContextMenuStrip = New ContextMenuStrip
-            pageCaptions.ContextMenuStrip.Items.Add("Show/Hide Quick Access Toolbar", Nothing, Sub() ToolbarLocation = If(ToolbarLocation = RibbonQuickAccessToolbarLocation.Hidden, RibbonQuickAccessToolbarLocation.Default, RibbonQuickAccessToolbarLocation.Hidden))
-            pageCaptions.ContextMenuStrip.Items.Add("Minimize the Ribbon", Nothing, Sub() Minimized = Not Minimized)
+            Controls.AddRange({groups, captions, Toolbar.Strip})
+            AddHandler captions.DoubleClick, Sub() Minimized = Not Minimized
+            captions.ContextMenuStrip = New ContextMenuStrip
+            captions.ContextMenuStrip.Items.Add("Show/Hide Quick Access Toolbar", Nothing, Sub() ToolbarLocation = If(ToolbarLocation = RibbonQuickAccessToolbarLocation.Hidden, RibbonQuickAccessToolbarLocation.Default, RibbonQuickAccessToolbarLocation.Hidden))
         End Sub
 
-        Friend Sub AddPage(page As RibbonPage)
-            pageArea.Controls.Add(page.Content)
-            pageArea.Controls.SetChildIndex(page.Content, 0)
-            ribbonPages.Add(page)
-        End Sub
-
-        Protected Overrides Sub OnLayout(e As LayoutEventArgs)
-            pageCaptions.Text = String.Join("    ", ribbonPages.Select(Function(page) page.Text))
-            MyBase.OnLayout(e)
+        Protected Overrides Sub OnCreateControl()
+            MyBase.OnCreateControl()
+            captions.Text = String.Join("    ", Pages.Select(Function(page) page.Text))
+            groups.Controls.AddRange(Pages.SelectMany(Function(page) page.Groups).Select(Function(group) group.Strip).ToArray())
         End Sub
 
         Public Property Minimized As Boolean
@@ -178,7 +132,7 @@ Namespace DevExpress.XtraBars.Ribbon
             Set(value As Boolean)
                 If value = _minimized Then Return
                 _minimized = value
-                pageArea.Visible = Not value
+                groups.Visible = Not value
                 RaiseEvent MinimizedChanged(Me, EventArgs.Empty)
             End Set
         End Property
@@ -210,66 +164,66 @@ Namespace DevExpress.XtraBars.Ribbon.Internal
 End Namespace
 
 Namespace DevExpress.XtraRichEdit.UI
-    Public Class AcceptAndMoveToNextSubItem : Inherits BarButtonItem : End Class
-    Public Class ChangeDisplayForReviewModeItem : Inherits BarButtonItem : End Class
-    Public Class ChangeHyphenationOptionsItem : Inherits BarButtonItem : End Class
-    Public Class ChangeTableCellsHorizontalTextDirectionItem : Inherits BarButtonItem : End Class
-    Public Class ChangeTableCellsRotateAll270TextDirectionItem : Inherits BarButtonItem : End Class
-    Public Class ChangeTableCellsRotateAll90TextDirectionItem : Inherits BarButtonItem : End Class
-    Public Class ChangeTableCellsRotateAsian270TextDirectionItem : Inherits BarButtonItem : End Class
-    Public Class ChangeTableCellsVerticalTextDirectionItem : Inherits BarButtonItem : End Class
-    Public Class DeleteWatermarkItem : Inherits BarButtonItem : End Class
-    Public Class DisplayForReviewModeComboBox : Inherits BarButtonItem : End Class
+    Public Class AcceptAndMoveToNextSubItem : Inherits BarItem : End Class
+    Public Class ChangeDisplayForReviewModeItem : Inherits BarItem : End Class
+    Public Class ChangeHyphenationOptionsItem : Inherits BarItem : End Class
+    Public Class ChangeTableCellsHorizontalTextDirectionItem : Inherits BarItem : End Class
+    Public Class ChangeTableCellsRotateAll270TextDirectionItem : Inherits BarItem : End Class
+    Public Class ChangeTableCellsRotateAll90TextDirectionItem : Inherits BarItem : End Class
+    Public Class ChangeTableCellsRotateAsian270TextDirectionItem : Inherits BarItem : End Class
+    Public Class ChangeTableCellsVerticalTextDirectionItem : Inherits BarItem : End Class
+    Public Class DeleteWatermarkItem : Inherits BarItem : End Class
+    Public Class DisplayForReviewModeComboBox : Inherits BarItem : End Class
     Public Class DocumentChangesRibbonPageGroup : Inherits RibbonPageGroup : End Class
-    Public Class EncryptDocumentItem : Inherits BarButtonItem : End Class
-    Public Class InsertEndnoteItem : Inherits BarButtonItem : End Class
-    Public Class InsertFootnoteItem : Inherits BarButtonItem : End Class
-    Public Class InsertObjectItem : Inherits BarButtonItem : End Class
-    Public Class InsertSectionBreakContinuousItem : Inherits BarButtonItem : End Class
-    Public Class NavigationNotesItem : Inherits BarButtonItem : End Class
-    Public Class NextChangeItem : Inherits BarButtonItem : End Class
+    Public Class EncryptDocumentItem : Inherits BarItem : End Class
+    Public Class InsertEndnoteItem : Inherits BarItem : End Class
+    Public Class InsertFootnoteItem : Inherits BarItem : End Class
+    Public Class InsertObjectItem : Inherits BarItem : End Class
+    Public Class InsertSectionBreakContinuousItem : Inherits BarItem : End Class
+    Public Class NavigationNotesItem : Inherits BarItem : End Class
+    Public Class NextChangeItem : Inherits BarItem : End Class
     Public Class NotesRibbonPageGroup : Inherits RibbonPageGroup : End Class
-    Public Class PreviousChangeItem : Inherits BarButtonItem : End Class
-    Public Class RejectAndMoveToNextSubItem : Inherits BarButtonItem : End Class
-    Public Class RtlDecreaseIndentItem : Inherits BarButtonItem : End Class
-    Public Class RtlIncreaseIndentItem : Inherits BarButtonItem : End Class
-    Public Class RtlToggleBulletedListItem : Inherits BarButtonItem : End Class
-    Public Class RtlToggleMultiLevelListItem : Inherits BarButtonItem : End Class
-    Public Class RtlToggleNumberingListItem : Inherits BarButtonItem : End Class
-    Public Class SetFloatingObjectInlineTextWrapTypeItem : Inherits BarButtonItem : End Class
-    Public Class SetHyphenateDocumentAutomaticItem : Inherits BarButtonItem : End Class
-    Public Class SetHyphenateDocumentNoneItem : Inherits BarButtonItem : End Class
-    Public Class ShowHyphenationOptionsFormItem : Inherits BarButtonItem : End Class
-    Public Class ShowMarkupSubItem : Inherits BarButtonItem : End Class
-    Public Class ShowNotesItem : Inherits BarButtonItem : End Class
+    Public Class PreviousChangeItem : Inherits BarItem : End Class
+    Public Class RejectAndMoveToNextSubItem : Inherits BarItem : End Class
+    Public Class RtlDecreaseIndentItem : Inherits BarItem : End Class
+    Public Class RtlIncreaseIndentItem : Inherits BarItem : End Class
+    Public Class RtlToggleBulletedListItem : Inherits BarItem : End Class
+    Public Class RtlToggleMultiLevelListItem : Inherits BarItem : End Class
+    Public Class RtlToggleNumberingListItem : Inherits BarItem : End Class
+    Public Class SetFloatingObjectInlineTextWrapTypeItem : Inherits BarItem : End Class
+    Public Class SetHyphenateDocumentAutomaticItem : Inherits BarItem : End Class
+    Public Class SetHyphenateDocumentNoneItem : Inherits BarItem : End Class
+    Public Class ShowHyphenationOptionsFormItem : Inherits BarItem : End Class
+    Public Class ShowMarkupSubItem : Inherits BarItem : End Class
+    Public Class ShowNotesItem : Inherits BarItem : End Class
     Public Class StylesRibbonPageGroup : Inherits RibbonPageGroup : End Class
-    Public Class ToggleParagraphAlignmentArabicJustifyGroupItem : Inherits BarButtonItem : End Class
-    Public Class ToggleParagraphAlignmentArabicJustifyItem : Inherits BarButtonItem : End Class
-    Public Class ToggleParagraphAlignmentDistributeItem : Inherits BarButtonItem : End Class
-    Public Class ToggleParagraphAlignmentJustifyHighItem : Inherits BarButtonItem : End Class
-    Public Class ToggleParagraphAlignmentJustifyLowItem : Inherits BarButtonItem : End Class
-    Public Class ToggleParagraphAlignmentJustifyMediumItem : Inherits BarButtonItem : End Class
-    Public Class ToggleParagraphAlignmentThaiDistributeItem : Inherits BarButtonItem : End Class
-    Public Class ToggleParagraphLeftToRightItem : Inherits BarButtonItem : End Class
-    Public Class ToggleParagraphRightToLeftItem : Inherits BarButtonItem : End Class
-    Public Class ToggleTableCellsBottomCenterRotate270AlignmentItem : Inherits BarButtonItem : End Class
-    Public Class ToggleTableCellsBottomCenterRotate90AlignmentItem : Inherits BarButtonItem : End Class
-    Public Class ToggleTableCellsBottomLeftRotate270AlignmentItem : Inherits BarButtonItem : End Class
-    Public Class ToggleTableCellsBottomLeftRotate90AlignmentItem : Inherits BarButtonItem : End Class
-    Public Class ToggleTableCellsBottomRightRotate270AlignmentItem : Inherits BarButtonItem : End Class
-    Public Class ToggleTableCellsBottomRightRotate90AlignmentItem : Inherits BarButtonItem : End Class
-    Public Class ToggleTableCellsMiddleCenterRotate270AlignmentItem : Inherits BarButtonItem : End Class
-    Public Class ToggleTableCellsMiddleCenterRotate90AlignmentItem : Inherits BarButtonItem : End Class
-    Public Class ToggleTableCellsMiddleLeftRotate270AlignmentItem : Inherits BarButtonItem : End Class
-    Public Class ToggleTableCellsMiddleLeftRotate90AlignmentItem : Inherits BarButtonItem : End Class
-    Public Class ToggleTableCellsMiddleRightRotate270AlignmentItem : Inherits BarButtonItem : End Class
-    Public Class ToggleTableCellsMiddleRightRotate90AlignmentItem : Inherits BarButtonItem : End Class
-    Public Class ToggleTableCellsTopCenterRotate270AlignmentItem : Inherits BarButtonItem : End Class
-    Public Class ToggleTableCellsTopCenterRotate90AlignmentItem : Inherits BarButtonItem : End Class
-    Public Class ToggleTableCellsTopLeftRotate270AlignmentItem : Inherits BarButtonItem : End Class
-    Public Class ToggleTableCellsTopLeftRotate90AlignmentItem : Inherits BarButtonItem : End Class
-    Public Class ToggleTableCellsTopRightRotate270AlignmentItem : Inherits BarButtonItem : End Class
-    Public Class ToggleTableCellsTopRightRotate90AlignmentItem : Inherits BarButtonItem : End Class
-    Public Class ToggleTrackChangesBarItem : Inherits BarButtonItem : End Class
-    Public Class WatermarkItem : Inherits BarButtonItem : End Class
+    Public Class ToggleParagraphAlignmentArabicJustifyGroupItem : Inherits BarItem : End Class
+    Public Class ToggleParagraphAlignmentArabicJustifyItem : Inherits BarItem : End Class
+    Public Class ToggleParagraphAlignmentDistributeItem : Inherits BarItem : End Class
+    Public Class ToggleParagraphAlignmentJustifyHighItem : Inherits BarItem : End Class
+    Public Class ToggleParagraphAlignmentJustifyLowItem : Inherits BarItem : End Class
+    Public Class ToggleParagraphAlignmentJustifyMediumItem : Inherits BarItem : End Class
+    Public Class ToggleParagraphAlignmentThaiDistributeItem : Inherits BarItem : End Class
+    Public Class ToggleParagraphLeftToRightItem : Inherits BarItem : End Class
+    Public Class ToggleParagraphRightToLeftItem : Inherits BarItem : End Class
+    Public Class ToggleTableCellsBottomCenterRotate270AlignmentItem : Inherits BarItem : End Class
+    Public Class ToggleTableCellsBottomCenterRotate90AlignmentItem : Inherits BarItem : End Class
+    Public Class ToggleTableCellsBottomLeftRotate270AlignmentItem : Inherits BarItem : End Class
+    Public Class ToggleTableCellsBottomLeftRotate90AlignmentItem : Inherits BarItem : End Class
+    Public Class ToggleTableCellsBottomRightRotate270AlignmentItem : Inherits BarItem : End Class
+    Public Class ToggleTableCellsBottomRightRotate90AlignmentItem : Inherits BarItem : End Class
+    Public Class ToggleTableCellsMiddleCenterRotate270AlignmentItem : Inherits BarItem : End Class
+    Public Class ToggleTableCellsMiddleCenterRotate90AlignmentItem : Inherits BarItem : End Class
+    Public Class ToggleTableCellsMiddleLeftRotate270AlignmentItem : Inherits BarItem : End Class
+    Public Class ToggleTableCellsMiddleLeftRotate90AlignmentItem : Inherits BarItem : End Class
+    Public Class ToggleTableCellsMiddleRightRotate270AlignmentItem : Inherits BarItem : End Class
+    Public Class ToggleTableCellsMiddleRightRotate90AlignmentItem : Inherits BarItem : End Class
+    Public Class ToggleTableCellsTopCenterRotate270AlignmentItem : Inherits BarItem : End Class
+    Public Class ToggleTableCellsTopCenterRotate90AlignmentItem : Inherits BarItem : End Class
+    Public Class ToggleTableCellsTopLeftRotate270AlignmentItem : Inherits BarItem : End Class
+    Public Class ToggleTableCellsTopLeftRotate90AlignmentItem : Inherits BarItem : End Class
+    Public Class ToggleTableCellsTopRightRotate270AlignmentItem : Inherits BarItem : End Class
+    Public Class ToggleTableCellsTopRightRotate90AlignmentItem : Inherits BarItem : End Class
+    Public Class ToggleTrackChangesBarItem : Inherits BarItem : End Class
+    Public Class WatermarkItem : Inherits BarItem : End Class
 End Namespace

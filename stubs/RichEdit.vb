@@ -1,18 +1,24 @@
-' Stand-in for DevExpress.XtraRichEdit (RichEditControl and its document and layout API), DevExpress.Office
-' and DevExpress.Drawing.Printing. .docx goes through NPOI, .odt through System.IO.Compression, .doc is read
-' through OpenMcdf and saved with an RTF body.
+' Stand-in for DevExpress.XtraRichEdit, DevExpress.Office and DevExpress.Drawing.Printing: .docx through NPOI,
+' .odt through System.IO.Compression, .rtf natively, .doc read through OpenMcdf and saved with an RTF body.
 Imports System.ComponentModel
 Imports System.IO.Compression
 Imports System.Text
 Imports System.Text.RegularExpressions
 Imports System.Xml.Linq
+Imports DevExpress.Drawing.Printing
+Imports DevExpress.XtraRichEdit
 Imports DevExpress.XtraRichEdit.API.Layout
 Imports DevExpress.XtraRichEdit.API.Native
-Imports XWPFDocument = NPOI.XWPF.UserModel.XWPFDocument
 Imports OpenMcdf
+Imports XWPFDocument = NPOI.XWPF.UserModel.XWPFDocument
 
 Namespace DevExpress.Office
     Friend Class OfficeNamespace
+    End Class
+End Namespace
+
+Namespace DevExpress.XtraRichEdit.Layout
+    Friend Class LayoutNamespace
     End Class
 End Namespace
 
@@ -23,23 +29,15 @@ Namespace DevExpress.Drawing.Printing
     End Enum
 End Namespace
 
-Namespace DevExpress.XtraRichEdit.Layout
-    Friend Class LayoutNamespace
-    End Class
-End Namespace
-
 Namespace DevExpress.XtraRichEdit.Model
     Public Class LangInfo
-        Public ReadOnly Property Latin As Globalization.CultureInfo
         Public Sub New(latin As Globalization.CultureInfo, bidi As Globalization.CultureInfo, eastAsia As Globalization.CultureInfo)
-            Me.Latin = latin
         End Sub
     End Class
 End Namespace
 
 Namespace DevExpress.XtraRichEdit
     Public Enum DocumentFormat
-        Undefined
         Doc
         OpenXml
         Rtf
@@ -54,20 +52,16 @@ Namespace DevExpress.XtraRichEdit
 
     Public Class BeforeExportEventArgs
         Inherits EventArgs
-        Public ReadOnly Property DocumentFormat As DocumentFormat
-        Public Sub New(format As DocumentFormat)
-            DocumentFormat = format
-        End Sub
     End Class
 
     Public Class DocumentSaveOptions
-        Public Property DefaultFormat As DocumentFormat = DocumentFormat.OpenXml
+        Public Property DefaultFormat As DocumentFormat
         Public Property CurrentFileName As String = ""
         Public Property CurrentFormat As DocumentFormat
     End Class
 
     Public Class SpellCheckerOptions
-        Public Property AutoDetectDocumentCulture As Boolean = True
+        Public Property AutoDetectDocumentCulture As Boolean
     End Class
 
     Public Class RichEditControlOptions
@@ -79,9 +73,7 @@ Namespace DevExpress.XtraRichEdit
         Friend Owner As RichEditControl
         Public ReadOnly Property CurrentPageIndex As Integer
             Get
-                Dim caret = Owner.SelectionStart
-                Dim pages = Owner.LayoutPages()
-                Return pages.FindIndex(Function(p) p.Rows.Last().Range.Start + p.Rows.Last().Range.Length > caret)
+                Return Owner.LayoutPages().FindIndex(Function(page) page.Rows.Last().Range.Start + page.Rows.Last().Range.Length > Owner.SelectionStart)
             End Get
         End Property
     End Class
@@ -104,8 +96,8 @@ Namespace DevExpress.XtraRichEdit
         Inherits RichTextBox
 
         Private Shared ReadOnly Formats As DocumentFormat() = {DocumentFormat.Doc, DocumentFormat.OpenXml, DocumentFormat.Rtf, DocumentFormat.OpenDocument}
-        Private Shared ReadOnly Extensions As String() = {".doc", ".docx", ".rtf", ".odt"}
-        Private Const Filter As String = "Word 97-2003 Document (*.doc)|*.doc|Word Document (*.docx)|*.docx|Rich Text Format (*.rtf)|*.rtf|OpenDocument Text (*.odt)|*.odt"
+        Private Const Filter As String = "Word 97-2003 Document|*.doc|Word Document|*.docx|Rich Text Format|*.rtf|OpenDocument Text|*.odt"
+        Private Shared ReadOnly TextNs As XNamespace = "urn:oasis:names:tc:opendocument:xmlns:text:1.0"
         Private _activeViewType As RichEditViewType = RichEditViewType.PrintLayout
         Private replacing As Boolean
         Private lastText As String = ""
@@ -126,7 +118,6 @@ Namespace DevExpress.XtraRichEdit
         Public ReadOnly Property DocumentLayout As New DocumentLayout
         Public Property SpellChecker As DevExpress.XtraSpellChecker.SpellChecker
         Public Shadows Property Modified As Boolean
-        Public Property Overtype As Boolean
 
         Public Sub New()
             Document = New Document(Me)
@@ -147,12 +138,11 @@ Namespace DevExpress.XtraRichEdit
         End Property
 
         Public Sub CreateNewDocument(raiseInitializeDocumentEvent As Boolean)
-            If ReplaceDocument(raiseInitializeDocumentEvent, "", False) Then Options.DocumentSaveOptions.CurrentFileName = ""
+            If ReplaceDocument(raiseInitializeDocumentEvent, "") Then Options.DocumentSaveOptions.CurrentFileName = ""
         End Sub
 
         Public Sub LoadDocument(fileName As String, documentFormat As DocumentFormat)
-            Dim body As String = ReadBody(fileName, documentFormat)
-            If Not ReplaceDocument(True, body, body.StartsWith("{\rtf")) Then Return
+            If Not ReplaceDocument(True, ReadBody(fileName, documentFormat)) Then Return
             Options.DocumentSaveOptions.CurrentFileName = fileName
             Options.DocumentSaveOptions.CurrentFormat = documentFormat
             RaiseEvent DocumentLoaded(Me, EventArgs.Empty)
@@ -167,22 +157,26 @@ Namespace DevExpress.XtraRichEdit
                     save.CurrentFormat = Formats(dialog.FilterIndex - 1)
                 End Using
             End If
-            RaiseEvent BeforeExport(Me, New BeforeExportEventArgs(save.CurrentFormat))
+            RaiseEvent BeforeExport(Me, New BeforeExportEventArgs)
             WriteBody(save.CurrentFileName, save.CurrentFormat)
             Modified = False
         End Sub
 
-        Private Function ReplaceDocument(raiseInitializeDocumentEvent As Boolean, body As String, isRtf As Boolean) As Boolean
+        Private Function ReplaceDocument(raiseInitializeDocumentEvent As Boolean, body As String) As Boolean
             Dim closing As New CancelEventArgs
             RaiseEvent DocumentClosing(Me, closing)
             If closing.Cancel Then Return False
             replacing = True
             Clear()
             If raiseInitializeDocumentEvent Then RaiseEvent InitializeDocument(Me, EventArgs.Empty)
-            If isRtf Then Rtf = body Else Text = body
-            If isRtf AndAlso Text.EndsWith(vbLf) Then
-                [Select](TextLength - 1, 1)
-                SelectedText = ""
+            If body.StartsWith("{\rtf") Then
+                Rtf = body
+                If Text.EndsWith(vbLf) Then
+                    [Select](TextLength - 1, 1)
+                    SelectedText = ""
+                End If
+            Else
+                Text = body
             End If
             ClearUndo()
             replacing = False
@@ -193,7 +187,7 @@ Namespace DevExpress.XtraRichEdit
             Return True
         End Function
 
-        ' Modified is set by a change of the text itself, not by a change of its font or colour.
+        ' Set by a change of the text, not of its font.
         Protected Overrides Sub OnTextChanged(e As EventArgs)
             If replacing Then Return
             If Text <> lastText Then Modified = True
@@ -201,11 +195,12 @@ Namespace DevExpress.XtraRichEdit
             MyBase.OnTextChanged(e)
         End Sub
 
+        ' Ctrl+Alt+P, N and S switch to the print layout, draft and simple views.
         Protected Overrides Sub OnKeyDown(e As KeyEventArgs)
             Select Case e.KeyData
                 Case Keys.Control Or Keys.O
-                    Using dialog As New OpenFileDialog With {.Filter = "Documents|*.doc;*.docx;*.rtf;*.odt|" & Filter}
-                        If dialog.ShowDialog() = DialogResult.OK Then LoadDocument(dialog.FileName, Formats(Array.IndexOf(Extensions, Path.GetExtension(dialog.FileName).ToLower())))
+                    Using dialog As New OpenFileDialog With {.Filter = Filter}
+                        If dialog.ShowDialog() = DialogResult.OK Then LoadDocument(dialog.FileName, Formats(dialog.FilterIndex - 1))
                     End Using
                 Case Keys.Control Or Keys.S
                     SaveDocument()
@@ -214,12 +209,8 @@ Namespace DevExpress.XtraRichEdit
                 Case Keys.Insert
                     Overtype = Not Overtype
                     RaiseEvent OvertypeChanged(Me, EventArgs.Empty)
-                Case Keys.Control Or Keys.Alt Or Keys.P
-                    ActiveViewType = RichEditViewType.PrintLayout
-                Case Keys.Control Or Keys.Alt Or Keys.N
-                    ActiveViewType = RichEditViewType.Draft
-                Case Keys.Control Or Keys.Alt Or Keys.S
-                    ActiveViewType = RichEditViewType.Simple
+                Case Keys.Control Or Keys.Alt Or Keys.P, Keys.Control Or Keys.Alt Or Keys.N, Keys.Control Or Keys.Alt Or Keys.S
+                    ActiveViewType = "SNP".IndexOf(ChrW(e.KeyCode))
                 Case Else
                     MyBase.OnKeyDown(e)
                     Return
@@ -227,51 +218,50 @@ Namespace DevExpress.XtraRichEdit
             e.SuppressKeyPress = True
         End Sub
 
+        Private Property Overtype As Boolean
+
         Protected Overrides Sub OnKeyPress(e As KeyPressEventArgs)
             If Overtype AndAlso SelectionLength = 0 AndAlso Not Char.IsControl(e.KeyChar) AndAlso SelectionStart < TextLength AndAlso Text(SelectionStart) <> vbLf Then SelectionLength = 1
             MyBase.OnKeyPress(e)
         End Sub
 
-        Protected Overrides Sub OnMouseUp(e As MouseEventArgs)
-            MyBase.OnMouseUp(e)
-            If e.Button = MouseButtons.Right AndAlso SpellChecker IsNot Nothing AndAlso SpellChecker.SpellCheckMode = DevExpress.XtraSpellChecker.SpellCheckMode.AsYouType Then SpellChecker.ShowSuggestions(Me, e.Location)
+        Protected Overrides Sub OnMouseDown(e As MouseEventArgs)
+            If e.Button = MouseButtons.Right AndAlso SpellChecker?.SpellCheckMode = DevExpress.XtraSpellChecker.SpellCheckMode.AsYouType Then ContextMenuStrip = SpellChecker.Suggestions(Me, e.Location)
+            MyBase.OnMouseDown(e)
         End Sub
 
         Friend Sub ApplyDefaults()
             Dim properties = Document.DefaultCharacterProperties
-            Dim wasModified = Modified
             replacing = True
             Font = New Font(properties.FontName, properties.FontSize)
             ForeColor = properties.ForeColor
             replacing = False
-            Modified = wasModified
         End Sub
 
-        ' Lays the text out in rows and pages from the font and the page size, with one-inch margins.
+        ' Rows and pages from the text, the font and the page size less one-inch margins.
         Friend Function LayoutPages() As List(Of LayoutPage)
-            Dim paper = If(Document.Sections(0).Page.PaperKind = DevExpress.Drawing.Printing.DXPaperKind.A4, New SizeF(595.3F, 841.9F), New SizeF(612, 792))
+            Dim paper = If(Document.Sections(0).Page.PaperKind = DXPaperKind.A4, New SizeF(595, 842), New SizeF(612, 792)) - New SizeF(144, 144)
             Dim key = Text & Font.ToString() & paper.ToString()
             If key = layoutKey Then Return pages
             pages = New List(Of LayoutPage)
-            Dim rows As New List(Of LayoutRow)
+            Dim rows As New List(Of LayoutRow), start = 0
             Using bitmap As New Bitmap(1, 1), graphics = System.Drawing.Graphics.FromImage(bitmap)
                 graphics.PageUnit = GraphicsUnit.Point
-                Dim rowsPerPage = Math.Max(1, CInt(Math.Floor((paper.Height - 144) / Font.GetHeight(graphics))))
-                Dim start = 0
                 For Each paragraph In Text.Split(ChrW(10))
                     Dim rowStart = start, x = 0F
                     For Each word As Match In Regex.Matches(paragraph, "\S+\s*|\s+")
                         If Not widths.ContainsKey(word.Value) Then widths(word.Value) = graphics.MeasureString(word.Value, Font, PointF.Empty, StringFormat.GenericTypographic).Width
-                        If x > 0 AndAlso x + widths(word.Value) > paper.Width - 144 Then
+                        If x > 0 AndAlso x + widths(word.Value) > paper.Width Then
                             rows.Add(New LayoutRow(rowStart, start + word.Index - rowStart))
                             rowStart = start + word.Index
                             x = 0
                         End If
                         x += widths(word.Value)
                     Next
-                    rows.Add(New LayoutRow(rowStart, start + paragraph.Length + 1 - rowStart))
                     start += paragraph.Length + 1
+                    rows.Add(New LayoutRow(rowStart, start - rowStart))
                 Next
+                Dim rowsPerPage = Math.Max(1, CInt(Math.Floor(paper.Height / Font.GetHeight(graphics))))
                 For first = 0 To rows.Count - 1 Step rowsPerPage
                     pages.Add(New LayoutPage(rows.Skip(first).Take(rowsPerPage).ToList()))
                 Next
@@ -285,7 +275,7 @@ Namespace DevExpress.XtraRichEdit
             Select Case format
                 Case DocumentFormat.OpenXml
                     Using stream = File.OpenRead(fileName)
-                        Return String.Join(vbLf, New XWPFDocument(stream).Paragraphs.Select(Function(p) p.Text))
+                        Return String.Join(vbLf, New XWPFDocument(stream).Paragraphs.Select(Function(paragraph) paragraph.Text))
                     End Using
                 Case DocumentFormat.OpenDocument
                     Using zip = ZipFile.OpenRead(fileName)
@@ -293,11 +283,9 @@ Namespace DevExpress.XtraRichEdit
                         Return String.Join(vbLf, content.Descendants().Where(Function(e) e.Name = TextNs + "p" OrElse e.Name = TextNs + "h").Select(AddressOf OdfText))
                     End Using
                 Case DocumentFormat.Doc
-                    If File.ReadAllText(fileName).StartsWith("{\rtf") Then Return File.ReadAllText(fileName)
-                    Return WordDocumentText(fileName)
-                Case Else
-                    Return File.ReadAllText(fileName)
+                    If Not File.ReadAllText(fileName).StartsWith("{\rtf") Then Return WordDocumentText(fileName)
             End Select
+            Return File.ReadAllText(fileName)
         End Function
 
         Private Sub WriteBody(fileName As String, format As DocumentFormat)
@@ -307,49 +295,44 @@ Namespace DevExpress.XtraRichEdit
                     For Each line In Text.Split(ChrW(10))
                         Dim run = docx.CreateParagraph().CreateRun()
                         run.SetText(line)
-                        run.FontFamily = Font.Name
-                        run.FontSize = Font.SizeInPoints
                     Next
                     Using stream = File.Create(fileName)
                         docx.Write(stream)
                     End Using
                 Case DocumentFormat.OpenDocument
                     Dim office As XNamespace = "urn:oasis:names:tc:opendocument:xmlns:office:1.0"
-                    Dim content As New XDocument(New XElement(office + "document-content", New XAttribute(XNamespace.Xmlns + "office", office), New XAttribute(XNamespace.Xmlns + "text", TextNs), New XAttribute(office + "version", "1.2"),
-                        New XElement(office + "body", New XElement(office + "text", Text.Split(ChrW(10)).Select(AddressOf OdfParagraph)))))
+                    Dim content As New XElement(office + "document-content", New XAttribute(XNamespace.Xmlns + "office", office), New XAttribute(XNamespace.Xmlns + "text", TextNs), New XAttribute(office + "version", "1.2"),
+                        New XElement(office + "body", New XElement(office + "text", Text.Split(ChrW(10)).Select(AddressOf OdfParagraph))))
                     File.Delete(fileName)
                     Using zip = ZipFile.Open(fileName, ZipArchiveMode.Create)
-                        WriteEntry(zip, "mimetype", "application/vnd.oasis.opendocument.text", CompressionLevel.NoCompression)
-                        WriteEntry(zip, "META-INF/manifest.xml", "<?xml version=""1.0"" encoding=""UTF-8""?><manifest:manifest xmlns:manifest=""urn:oasis:names:tc:opendocument:xmlns:manifest:1.0"" manifest:version=""1.2""><manifest:file-entry manifest:full-path=""/"" manifest:media-type=""application/vnd.oasis.opendocument.text""/><manifest:file-entry manifest:full-path=""content.xml"" manifest:media-type=""text/xml""/></manifest:manifest>", CompressionLevel.Optimal)
-                        WriteEntry(zip, "content.xml", "<?xml version=""1.0"" encoding=""UTF-8""?>" & content.ToString(SaveOptions.DisableFormatting), CompressionLevel.Optimal)
+                        WriteEntry(zip, "mimetype", "application/vnd.oasis.opendocument.text")
+                        WriteEntry(zip, "META-INF/manifest.xml", "<manifest:manifest xmlns:manifest=""urn:oasis:names:tc:opendocument:xmlns:manifest:1.0"" manifest:version=""1.2""><manifest:file-entry manifest:full-path=""/"" manifest:media-type=""application/vnd.oasis.opendocument.text""/><manifest:file-entry manifest:full-path=""content.xml"" manifest:media-type=""text/xml""/></manifest:manifest>")
+                        WriteEntry(zip, "content.xml", content.ToString(SaveOptions.DisableFormatting))
                     End Using
                 Case Else
                     File.WriteAllText(fileName, Rtf)
             End Select
         End Sub
 
-        Private Shared ReadOnly TextNs As XNamespace = "urn:oasis:names:tc:opendocument:xmlns:text:1.0"
-
-        Private Shared Sub WriteEntry(zip As ZipArchive, name As String, content As String, level As CompressionLevel)
-            Using writer As New StreamWriter(zip.CreateEntry(name, level).Open(), New UTF8Encoding(False))
+        Private Shared Sub WriteEntry(zip As ZipArchive, name As String, content As String)
+            Using writer As New StreamWriter(zip.CreateEntry(name, If(name = "mimetype", CompressionLevel.NoCompression, CompressionLevel.Optimal)).Open())
                 writer.Write(content)
             End Using
         End Sub
 
-        Private Shared Function OdfText(element As XElement) As String
-            Return String.Concat(element.Nodes().Select(Function(node)
-                                                            If TypeOf node Is XText Then Return Regex.Replace(CType(node, XText).Value, "[ \t\r\n]+", " ")
-                                                            Dim child = CType(node, XElement)
-                                                            Select Case child.Name.LocalName
-                                                                Case "s" : Return Space(If(CType(child.Attribute(TextNs + "c"), Integer?), 1))
-                                                                Case "tab" : Return vbTab
-                                                                Case "line-break" : Return vbLf
-                                                                Case "note", "annotation" : Return ""
-                                                                Case Else : Return OdfText(child)
-                                                            End Select
-                                                        End Function))
+        Private Shared Function OdfText(node As XNode) As String
+            Dim element = TryCast(node, XElement)
+            If element Is Nothing Then Return Regex.Replace(CType(node, XText).Value, "[ \t\r\n]+", " ")
+            Select Case element.Name.LocalName
+                Case "s" : Return Space(If(CType(element.Attribute(TextNs + "c"), Integer?), 1))
+                Case "tab" : Return vbTab
+                Case "line-break" : Return vbLf
+                Case "note", "annotation" : Return ""
+            End Select
+            Return String.Concat(element.Nodes().Select(AddressOf OdfText))
         End Function
 
+        ' Runs of spaces and a leading space go in text:s, which ODF does not collapse.
         Private Shared Function OdfParagraph(line As String) As XElement
             Dim paragraph As New XElement(TextNs + "p"), position = 0
             For Each part In Regex.Split(line, "( {2,}|^ |\t)")
@@ -366,7 +349,7 @@ Namespace DevExpress.XtraRichEdit
             Return paragraph
         End Function
 
-        ' The main text of a Word 97-2003 file: the pieces listed in the table stream's piece table (Clx).
+        ' The main text of a Word 97-2003 file: the pieces of the table stream's piece table.
         Private Shared Function WordDocumentText(fileName As String) As String
             Using root = RootStorage.OpenRead(fileName)
                 Dim word = ReadStream(root.OpenStream("WordDocument"))
@@ -382,7 +365,7 @@ Namespace DevExpress.XtraRichEdit
                 Dim text As New StringBuilder
                 For piece = 0 To count - 1
                     Dim length = BitConverter.ToInt32(table, clx + 9 + piece * 4) - BitConverter.ToInt32(table, clx + 5 + piece * 4)
-                    Dim fc = BitConverter.ToInt32(table, clx + 5 + (count + 1) * 4 + piece * 8 + 2)
+                    Dim fc = BitConverter.ToInt32(table, clx + 7 + (count + 1) * 4 + piece * 8)
                     If (fc And &H40000000) <> 0 Then
                         text.Append(Encoding.GetEncoding(1252).GetString(word, (fc And &H3FFFFFFF) \ 2, length))
                     Else
@@ -406,19 +389,15 @@ End Namespace
 
 Namespace DevExpress.XtraRichEdit.API.Native
     Public Enum CompatibilityMode
-        Word2003
-        Word2007
-        Word2010
-        Word2013
+        Word2013 = 15
     End Enum
 
     Public Class CompatibilitySettings
-        Public Property CompatibilityMode As CompatibilityMode = CompatibilityMode.Word2013
+        Public Property CompatibilityMode As CompatibilityMode
     End Class
 
     Public Class SectionPage
-        Friend Owner As Document
-        Public Property PaperKind As DevExpress.Drawing.Printing.DXPaperKind = DevExpress.Drawing.Printing.DXPaperKind.Letter
+        Public Property PaperKind As DXPaperKind = DXPaperKind.Letter
     End Class
 
     Public Class Section
@@ -439,13 +418,13 @@ Namespace DevExpress.XtraRichEdit.API.Native
     End Class
 
     Public Class CharacterProperties
-        Private ReadOnly owner As DevExpress.XtraRichEdit.RichEditControl
+        Private ReadOnly owner As RichEditControl
         Private _fontName As String = "Calibri"
         Private _fontSize As Single = 11
         Private _foreColor As Color = Color.Black
         Public Property Language As DevExpress.XtraRichEdit.Model.LangInfo
 
-        Friend Sub New(owner As DevExpress.XtraRichEdit.RichEditControl)
+        Friend Sub New(owner As RichEditControl)
             Me.owner = owner
         End Sub
 
@@ -481,22 +460,16 @@ Namespace DevExpress.XtraRichEdit.API.Native
     End Class
 
     Public Class Document
-        Private ReadOnly owner As DevExpress.XtraRichEdit.RichEditControl
+        Friend ReadOnly owner As RichEditControl
         Public ReadOnly Property Sections As New List(Of Section) From {New Section}
         Public ReadOnly Property DefaultCharacterProperties As CharacterProperties
         Public ReadOnly Property CompatibilitySettings As New CompatibilitySettings
         Public ReadOnly Property Range As New DocumentRange
 
-        Friend Sub New(owner As DevExpress.XtraRichEdit.RichEditControl)
+        Friend Sub New(owner As RichEditControl)
             Me.owner = owner
             DefaultCharacterProperties = New CharacterProperties(owner)
         End Sub
-
-        Friend ReadOnly Property Text As String
-            Get
-                Return owner.Text
-            End Get
-        End Property
 
         Public ReadOnly Property CaretPosition As DocumentPosition
             Get
@@ -545,13 +518,13 @@ Namespace DevExpress.XtraRichEdit.API.Native
         End Sub
     End Class
 
-    ' Walks the document as text runs, one per paragraph, each followed by its paragraph end.
+    ' One text run a paragraph, then its end.
     Public Class DocumentIterator
         Private ReadOnly elements As New List(Of DocumentElementBase)
         Private index As Integer = -1
 
         Public Sub New(document As Document, visitSubDocuments As Boolean)
-            For Each paragraph In document.Text.Split(ChrW(10))
+            For Each paragraph In document.owner.Text.Split(ChrW(10))
                 If paragraph <> "" Then elements.Add(New DocumentText(paragraph))
                 elements.Add(New DocumentParagraphEnd)
             Next
@@ -574,7 +547,7 @@ Namespace DevExpress.XtraRichEdit.API.Layout
     Public Class FixedRange
         Public ReadOnly Property Start As Integer
         Public ReadOnly Property Length As Integer
-        Public Sub New(start As Integer, length As Integer)
+        Friend Sub New(start As Integer, length As Integer)
             Me.Start = start
             Me.Length = length
         End Sub
@@ -583,7 +556,7 @@ Namespace DevExpress.XtraRichEdit.API.Layout
     Public MustInherit Class LayoutElement
     End Class
 
-    ' A laid-out line; its range takes in the paragraph mark on a paragraph's last row.
+    ' A laid-out line; on a paragraph's last row the range takes in the paragraph mark.
     Public Class LayoutRow
         Inherits LayoutElement
         Public ReadOnly Property Range As FixedRange
@@ -602,7 +575,7 @@ Namespace DevExpress.XtraRichEdit.API.Layout
 
     Public MustInherit Class LayoutVisitor
         Public Sub Visit(element As LayoutElement)
-            If TypeOf element Is LayoutPage Then VisitPage(CType(element, LayoutPage)) Else VisitRow(CType(element, LayoutRow))
+            If TypeOf element Is LayoutPage Then VisitPage(element) Else VisitRow(element)
         End Sub
         Protected Overridable Sub VisitPage(page As LayoutPage)
             page.Rows.ForEach(AddressOf Visit)

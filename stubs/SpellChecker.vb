@@ -1,5 +1,5 @@
 ' Stand-in for DevExpress.XtraSpellChecker: words are checked with WeCantSpell.Hunspell against OpenOffice
-' (Hunspell) dictionaries and a plain word-list custom dictionary.
+' (Hunspell) dictionaries and a custom dictionary file of one word a line.
 Imports System.ComponentModel
 Imports System.Globalization
 Imports WeCantSpell.Hunspell
@@ -12,35 +12,20 @@ Namespace DevExpress.XtraSpellChecker
 
     Public MustInherit Class SpellCheckerDictionaryBase
         Public Property DictionaryPath As String
-        Public Property Culture As CultureInfo = CultureInfo.InvariantCulture
+        Public Property Culture As CultureInfo
         Friend MustOverride Function Contains(word As String) As Boolean
-        Friend Overridable Function Suggest(word As String) As IEnumerable(Of String)
-            Return {}
-        End Function
     End Class
 
     Public Class SpellCheckerOpenOfficeDictionary
         Inherits SpellCheckerDictionaryBase
-        Private words As WordList
+        Friend ReadOnly Words As New Lazy(Of WordList)(Function() WordList.CreateFromFiles(DictionaryPath, GrammarPath))
         Public Property GrammarPath As String
 
-        Private ReadOnly Property Loaded As WordList
-            Get
-                If words Is Nothing Then words = WordList.CreateFromFiles(DictionaryPath, GrammarPath)
-                Return words
-            End Get
-        End Property
-
         Friend Overrides Function Contains(word As String) As Boolean
-            Return Loaded.Check(word)
-        End Function
-
-        Friend Overrides Function Suggest(word As String) As IEnumerable(Of String)
-            Return Loaded.Suggest(word)
+            Return Words.Value.Check(word)
         End Function
     End Class
 
-    ' One word a line; words added by the user are appended to the file.
     Public Class SpellCheckerCustomDictionary
         Inherits SpellCheckerDictionaryBase
         Private words As HashSet(Of String)
@@ -57,55 +42,42 @@ Namespace DevExpress.XtraSpellChecker
         End Sub
     End Class
 
+    ' Words are checked against the dictionaries of the checker's Culture and those of the invariant culture.
     Public Class SpellChecker
         Inherits Component
         Public ReadOnly Property Dictionaries As New List(Of SpellCheckerDictionaryBase)
-        Public Property Culture As CultureInfo = CultureInfo.CurrentCulture
+        Public Property Culture As CultureInfo
         Public Property SpellCheckMode As SpellCheckMode
 
-        ' The dictionaries of the checker's culture, and those of the invariant culture, which serve every language.
         Private ReadOnly Property Active As IEnumerable(Of SpellCheckerDictionaryBase)
             Get
                 Return Dictionaries.Where(Function(d) d.Culture.Equals(Culture) OrElse d.Culture.Equals(CultureInfo.InvariantCulture))
             End Get
         End Property
 
-        Public Function IsMisspelledWord(word As String) As Boolean
-            Return Not Active.Any(Function(d) d.Contains(word))
-        End Function
-
-        Public Function GetSuggestions(word As String) As List(Of String)
-            Return Active.SelectMany(Function(d) d.Suggest(word)).Distinct().Take(8).ToList()
-        End Function
-
-        ' The menu of a right-click on a misspelled word: suggestions, then Add to Dictionary.
-        Friend Sub ShowSuggestions(editor As RichTextBox, location As Point)
-            Dim text = editor.Text
-            Dim start = editor.GetCharIndexFromPosition(location), [end] = start
-            While start > 0 AndAlso IsWordChar(text(start - 1))
+        ' A right-click on a word that no dictionary holds: its suggestions (a choice replaces it), then Add to Dictionary.
+        Friend Function Suggestions(editor As RichTextBox, location As Point) As ContextMenuStrip
+            Dim text = editor.Text, start = editor.GetCharIndexFromPosition(location), [end] = start
+            While start > 0 AndAlso (Char.IsLetter(text(start - 1)) OrElse text(start - 1) = "'"c)
                 start -= 1
             End While
-            While [end] < text.Length AndAlso IsWordChar(text([end]))
+            While [end] < text.Length AndAlso (Char.IsLetter(text([end])) OrElse text([end]) = "'"c)
                 [end] += 1
             End While
             Dim word = text.Substring(start, [end] - start).Trim("'"c)
-            If word = "" OrElse word.Any(AddressOf Char.IsDigit) OrElse Not IsMisspelledWord(word) Then Return
+            If word = "" OrElse Active.Any(Function(d) d.Contains(word)) Then Return Nothing
             Dim menu As New ContextMenuStrip
-            For Each suggestion In GetSuggestions(word)
+            For Each suggestion In Active.OfType(Of SpellCheckerOpenOfficeDictionary).SelectMany(Function(d) d.Words.Value.Suggest(word)).Take(8)
                 menu.Items.Add(suggestion, Nothing, Sub()
                                                         editor.Select(text.IndexOf(word, start), word.Length)
                                                         editor.SelectedText = suggestion
                                                     End Sub)
             Next
-            If menu.Items.Count = 0 Then menu.Items.Add("(no spelling suggestions)").Enabled = False
-            menu.Items.Add(New ToolStripSeparator)
-            Dim custom = Active.OfType(Of SpellCheckerCustomDictionary).FirstOrDefault()
-            If custom IsNot Nothing Then menu.Items.Add("Add to Dictionary", Nothing, Sub() custom.AddWord(word))
-            menu.Show(editor, location)
-        End Sub
-
-        Private Shared Function IsWordChar(c As Char) As Boolean
-            Return Char.IsLetterOrDigit(c) OrElse c = "'"c
+            menu.Items.Add("-")
+            For Each custom In Active.OfType(Of SpellCheckerCustomDictionary)
+                menu.Items.Add("Add to Dictionary", Nothing, Sub() custom.AddWord(word))
+            Next
+            Return menu
         End Function
     End Class
 End Namespace
