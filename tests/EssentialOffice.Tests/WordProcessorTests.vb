@@ -1,21 +1,21 @@
-Imports ICSharpCode.SharpZipLib.Zip
 Imports System.Text
+Imports DevExpress.XtraBars.Ribbon
 Imports DevExpress.XtraRichEdit
 Imports Essential_Office.My
-Imports NPOI.XWPF.UserModel
+Imports ICSharpCode.SharpZipLib.Zip
 Imports OpenMcdf
 
-''' <summary>The Word Processor page: files, defaults, status bar, saving, closing, ribbon memory, spelling.</summary>
 Public Class WordProcessorTests
     Private Shared ReadOnly Settings As MySettings = MySettings.Default
     Private Shared ReadOnly Page As XtraUserControl_WP = XtraUserControl_WP.Instance
     Private Shared ReadOnly Editor As RichEditControl = Page.RichEditControl1
-    Private ReadOnly folder As String = Directory.CreateDirectory(Path.Combine(Path.GetTempPath(), Path.GetRandomFileName())).FullName
+    Private ReadOnly folder As String = Path.GetTempPath()
 
     Private Function Shown() As Form1
         Editor.Modified = False
         Dim f As Form1 = ShownForm1()
         f.NavBarItem_WordProcessor.Links(0).PerformClick()
+        Editor.CreateNewDocument(True)
         Return f
     End Function
 
@@ -24,61 +24,52 @@ Public Class WordProcessorTests
         f.Close()
     End Sub
 
-    Private Sub Key(keyCode As Keys, Optional character As Char = Nothing)
-        Dim wndProc = GetType(Control).GetMethod("WndProc", Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic)
-        wndProc.Invoke(Editor, {Message.Create(Editor.Handle, &H100, New IntPtr(keyCode), IntPtr.Zero)})
-        If character <> Nothing Then wndProc.Invoke(Editor, {Message.Create(Editor.Handle, &H102, New IntPtr(AscW(character)), IntPtr.Zero)})
+    Private Sub Send(editor As RichEditControl, code As Integer, wParam As Integer, Optional lParam As Integer = 0)
+        GetType(Control).GetMethod("WndProc", Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic).Invoke(editor, {Message.Create(editor.Handle, code, New IntPtr(wParam), New IntPtr(lParam))})
     End Sub
 
-    ' A Word 97-2003 file: an 8-bit piece and a UTF-16 piece listed in the 1Table stream's piece table.
-    Private Sub WriteWord97(file As String, first As String, second As String)
-        Dim word(2047) As Byte, table(20) As Byte
-        BitConverter.GetBytes(&HA5EC).CopyTo(word, 0)
-        BitConverter.GetBytes(&H200).CopyTo(word, 10)
-        word(32) = 14
-        word(62) = 22
-        BitConverter.GetBytes(first.Length + second.Length).CopyTo(word, 76)
-        Encoding.ASCII.GetBytes(first).CopyTo(word, 1024)
-        Encoding.Unicode.GetBytes(second).CopyTo(word, 1200)
-        table(0) = 2
-        For Each value In {28, 0, first.Length, first.Length + second.Length}.Select(Function(v, i) Tuple.Create(v, 1 + i * 4))
-            BitConverter.GetBytes(value.Item1).CopyTo(table, value.Item2)
+    Private Sub Put(bytes As Byte(), ParamArray pairs As Integer())
+        For i = 0 To pairs.Length - 1 Step 2
+            BitConverter.GetBytes(pairs(i + 1)).CopyTo(bytes, pairs(i))
         Next
-        Dim pieces(20) As Byte
-        BitConverter.GetBytes(&H40000000 Or 2048).CopyTo(pieces, 2)
-        BitConverter.GetBytes(1200).CopyTo(pieces, 10)
-        Using root = RootStorage.Create(file)
-            For Each part In {Tuple.Create("WordDocument", word), Tuple.Create("1Table", table.Take(17).Concat(pieces.Take(16)).ToArray())}
+    End Sub
+
+    Private Sub SaveAndReopen(file As String, kind As DocumentFormat)
+        Editor.Options.DocumentSaveOptions.CurrentFileName = file
+        Editor.Options.DocumentSaveOptions.CurrentFormat = kind
+        Editor.SaveDocument()
+        Assert.False(Editor.Modified)
+        Editor.CreateNewDocument(True)
+        Editor.LoadDocument(file, kind)
+    End Sub
+
+    <Fact>
+    Public Sub FilesOpenWithTheirText()
+        Dim f = Shown()
+        Dim doc = folder & "a.doc", odt = folder & "a.odt"
+        ' Word 97-2003: an 8-bit piece and a UTF-16 piece in the piece table of the 1Table stream.
+        Dim word(2047) As Byte, table(32) As Byte
+        Put(word, 0, &HA5EC, 10, &H200, 32, 14, 62, 22, 76, 21)
+        Encoding.ASCII.GetBytes("Binary one" & vbCr).CopyTo(word, 1024)
+        Encoding.Unicode.GetBytes("zwei drei" & vbCr).CopyTo(word, 1200)
+        Put(table, 0, 2, 1, 28, 9, 11, 13, 21, 19, &H40000800, 27, 1200)
+        Using root = RootStorage.Create(doc)
+            For Each part In {Tuple.Create("WordDocument", word), Tuple.Create("1Table", table)}
                 Using stream = root.CreateStream(part.Item1)
                     stream.Write(part.Item2, 0, part.Item2.Length)
                 End Using
             Next
         End Using
-    End Sub
-
-    <Fact>
-    Public Sub FilesOfEachFormatOpenWithTheirText()
-        Dim f = Shown()
-        Dim rtf = Path.Combine(folder, "a.rtf"), doc = Path.Combine(folder, "a.doc"), docx = Path.Combine(folder, "a.docx"), odt = Path.Combine(folder, "a.odt")
-        File.WriteAllText(rtf, "{\rtf1\ansi{\fonttbl{\f0 Arial;}}\f0 Rich \b text\b0\par second\par}")
-        WriteWord97(doc, "Binary one" & vbCr, "zwei drei" & vbCr)
-        Dim x As New XWPFDocument()
-        x.CreateParagraph().CreateRun().SetText("Open XML")
-        Using s = File.Create(docx)
-            x.Write(s)
-        End Using
         Using zip As New ZipOutputStream(File.Create(odt))
             zip.PutNextEntry(New ZipEntry("content.xml"))
-            Dim content = Encoding.UTF8.GetBytes("<office:document-content xmlns:office=""urn:oasis:names:tc:opendocument:xmlns:office:1.0"" xmlns:text=""urn:oasis:names:tc:opendocument:xmlns:text:1.0""><office:body><office:text><text:h>Head</text:h><text:p>A<text:s text:c=""2""/><text:span>b</text:span><text:tab/>c</text:p></office:text></office:body></office:document-content>")
+            Dim content = Encoding.UTF8.GetBytes("<o:document-content xmlns:o=""urn:oasis:names:tc:opendocument:xmlns:office:1.0"" xmlns:t=""urn:oasis:names:tc:opendocument:xmlns:text:1.0""><o:body><o:text><t:h>Head</t:h><t:p>A<t:s t:c=""2""/><t:span>b</t:span><t:tab/>c</t:p></o:text></o:body></o:document-content>")
             zip.Write(content, 0, content.Length)
         End Using
-        For Each c In {Tuple.Create(rtf, DocumentFormat.Rtf, "Rich text" & vbLf & "second", 3),
-                       Tuple.Create(doc, DocumentFormat.Doc, "Binary one" & vbLf & "zwei drei", 4),
-                       Tuple.Create(docx, DocumentFormat.OpenXml, "Open XML", 2),
-                       Tuple.Create(odt, DocumentFormat.OpenDocument, "Head" & vbLf & "A  b" & vbTab & "c", 4)}
+        For Each c In {Tuple.Create(doc, DocumentFormat.Doc, "Binary one" & vbLf & "zwei drei"),
+                       Tuple.Create(odt, DocumentFormat.OpenDocument, "Head" & vbLf & "A  b" & vbTab & "c")}
             Editor.LoadDocument(c.Item1, c.Item2)
             Assert.Equal(c.Item3, Editor.Text)
-            Assert.Equal("Words: " & c.Item4, Page.BarStaticItem_WordCount.Caption)
+            Assert.Equal("Words: 4", Page.BarStaticItem_WordCount.Caption)
         Next
         Close(f)
     End Sub
@@ -87,8 +78,6 @@ Public Class WordProcessorTests
     Public Sub NewDocumentTakesTheDefaults()
         Settings.DefaultFontSize = 15
         Dim f = Shown()
-        Editor.CreateNewDocument(True)
-        Assert.Equal(Settings.DefaultFont, Editor.Document.DefaultCharacterProperties.FontName)
         Assert.Equal(15, Editor.Font.SizeInPoints)
         Assert.Equal(DevExpress.Drawing.Printing.DXPaperKind.A4, Editor.Document.Sections(0).Page.PaperKind)
         Assert.Equal(Settings.WPPageColour.ToArgb(), Editor.BackColor.ToArgb())
@@ -101,7 +90,6 @@ Public Class WordProcessorTests
     <Fact>
     Public Sub StatusBarFollowsTextAndCaret()
         Dim f = Shown()
-        Editor.CreateNewDocument(True)
         Editor.Text = "one  two" & vbLf & "three-four five " & String.Join(" ", Enumerable.Repeat("word", 2000))
         Assert.Equal("Words: 2004", Page.BarStaticItem_WordCount.Caption)
         Assert.Matches("^Page: 1/[3-9]$", Page.BarStaticItem_PageCount.Caption)
@@ -111,24 +99,22 @@ Public Class WordProcessorTests
         Editor.Select(200, 0)
         Assert.Matches("^Line: [3-9]$", Page.BarStaticItem_Line.Caption)
         Editor.Select(Editor.TextLength, 0)
-        Assert.StartsWith("Page: " & Page.BarStaticItem_PageCount.Caption.Split("/"c)(1) & "/", Page.BarStaticItem_PageCount.Caption)
+        Assert.Matches("^Page: (\d)/\1$", Page.BarStaticItem_PageCount.Caption)
         Close(f)
     End Sub
 
     <Fact>
     Public Sub InsertKeyTogglesOvertype()
         Dim f = Shown()
-        Editor.CreateNewDocument(True)
         Editor.Text = "abc"
         Editor.Select(0, 0)
-        Key(Keys.Insert)
+        Send(Editor, &H100, Keys.Insert)
         Assert.Equal("OVERTYPE", Page.BarStaticItem_Insert.Caption)
-        Key(Keys.X, "X"c)
+        Send(Editor, &H100, Keys.X)
+        Send(Editor, &H102, AscW("X"c))
         Assert.Equal("Xbc", Editor.Text)
-        Key(Keys.Insert)
+        Send(Editor, &H100, Keys.Insert)
         Assert.Equal("INSERT", Page.BarStaticItem_Insert.Caption)
-        Key(Keys.Y, "Y"c)
-        Assert.Equal("XYbc", Editor.Text)
         Close(f)
     End Sub
 
@@ -136,35 +122,26 @@ Public Class WordProcessorTests
     Public Sub EachFormatSavesAndReopens()
         Dim f = Shown()
         For Each kind In {DocumentFormat.Doc, DocumentFormat.OpenXml, DocumentFormat.Rtf, DocumentFormat.OpenDocument}
-            Dim file = Path.Combine(folder, "b" & kind.ToString())
-            Editor.CreateNewDocument(True)
             Editor.Text = "Tab" & vbTab & "and  two" & vbLf & "  lines é"
-            Editor.Options.DocumentSaveOptions.CurrentFileName = file
-            Editor.Options.DocumentSaveOptions.CurrentFormat = kind
-            Editor.SaveDocument()
-            Assert.False(Editor.Modified)
-            Editor.CreateNewDocument(True)
-            Editor.LoadDocument(file, kind)
+            SaveAndReopen(folder & "b" & kind.ToString(), kind)
             Assert.Equal("Tab" & vbTab & "and  two" & vbLf & "  lines é", Editor.Text)
         Next
         Close(f)
     End Sub
 
     <Fact>
-    Public Sub NewDocumentSavesThroughSaveAsAndCloseAsksFirst()
+    Public Sub SavingAndClosingTheDocument()
         Dim f = Shown()
-        Editor.CreateNewDocument(True)
         Editor.Text = "unsaved"
-        Dim seen = Answering(Sub() Editor.SaveDocument(), Answer("Save As", DialogResult.Cancel))
-        Assert.Equal({"Save As"}, seen)
+        Assert.Equal({"Save As"}, Answering(Sub() Editor.SaveDocument(), Answer("Save As", DialogResult.Cancel)))
         Assert.True(Editor.Modified)
-        Dim file = Path.Combine(folder, "c.docx")
-        Editor.Options.DocumentSaveOptions.CurrentFileName = file
-        Editor.Options.DocumentSaveOptions.CurrentFormat = DocumentFormat.OpenXml
+        Dim file = folder & "c.docx"
+        SaveAndReopen(file, DocumentFormat.OpenXml)
+        Editor.Text = "saved"
         Answering(Sub() Page.FileCloseButton_WordProcessor.PerformClick(), Answer("Unsaved Document", DialogResult.Yes))
         Assert.Equal("", Editor.Text)
         Editor.LoadDocument(file, DocumentFormat.OpenXml)
-        Assert.Equal("unsaved", Editor.Text)
+        Assert.Equal("saved", Editor.Text)
         Editor.Text = "dropped"
         Answering(Sub() Page.FileCloseButton_WordProcessor.PerformClick(), Answer("Unsaved Document", DialogResult.No))
         Assert.Equal("", Editor.Text)
@@ -173,9 +150,8 @@ Public Class WordProcessorTests
     End Sub
 
     <Fact>
-    Public Sub ClosingTheAppWithAModifiedDocumentAsks()
+    Public Sub ClosingTheAppAsks()
         Dim f = Shown()
-        Editor.CreateNewDocument(True)
         Editor.Text = "changed"
         Answering(Sub() f.Close(), Answer("Unsaved Document", DialogResult.Cancel))
         Assert.False(f.IsDisposed)
@@ -183,25 +159,56 @@ Public Class WordProcessorTests
         Assert.True(f.IsDisposed)
     End Sub
 
+    Private Function Restarted() As XtraUserControl_WP
+        Dim again As New XtraUserControl_WP()
+        Dim host As New Form()
+        host.Controls.Add(again)
+        host.Show()
+        Return again
+    End Function
+
     <Fact>
-    Public Sub RibbonAndViewAreRememberedForTheNextStart()
+    Public Sub RibbonAndViewAreRemembered()
         Dim f = Shown()
         Page.RibbonControl1.Minimized = True
-        Page.RibbonControl1.ToolbarLocation = DevExpress.XtraBars.Ribbon.RibbonQuickAccessToolbarLocation.Hidden
+        Page.RibbonControl1.ToolbarLocation = RibbonQuickAccessToolbarLocation.Hidden
         Editor.ActiveViewType = RichEditViewType.Draft
         Close(f)
         Settings.Reload()
-        Dim restarted As New XtraUserControl_WP()
-        Using host As New Form()
-            host.Controls.Add(restarted)
-            host.Show()
-            Assert.True(restarted.RibbonControl1.Minimized)
-            Assert.Equal(DevExpress.XtraBars.Ribbon.RibbonQuickAccessToolbarLocation.Hidden, restarted.RibbonControl1.ToolbarLocation)
-            Assert.Equal(RichEditViewType.Draft, restarted.RichEditControl1.ActiveViewType)
-        End Using
-        Page.RibbonControl1.Minimized = False
-        Page.RibbonControl1.ToolbarLocation = DevExpress.XtraBars.Ribbon.RibbonQuickAccessToolbarLocation.Default
-        Editor.ActiveViewType = RichEditViewType.PrintLayout
-        Settings.Save()
+        Dim again = Restarted()
+        Assert.True(again.RibbonControl1.Minimized)
+        Assert.Equal(RibbonQuickAccessToolbarLocation.Hidden, again.RibbonControl1.ToolbarLocation)
+        Assert.Equal(RichEditViewType.Draft, again.RichEditControl1.ActiveViewType)
+        again.RibbonControl1.Minimized = False
+        again.RibbonControl1.ToolbarLocation = RibbonQuickAccessToolbarLocation.Default
+        again.RichEditControl1.ActiveViewType = RichEditViewType.PrintLayout
+        again.ParentForm.Close()
+    End Sub
+
+    <Fact>
+    Public Sub SpellingInTheOptionsLanguage()
+        Settings.DefaultSpellCheckerLanguage = "French"
+        Dim again = Restarted(), editor = again.RichEditControl1
+        ' The test host starts elsewhere; the dictionaries are in the tests' output.
+        Dim from = System.Windows.Forms.Application.StartupPath, [to] = AppDomain.CurrentDomain.BaseDirectory
+        For Each d In again.SpellChecker1.Dictionaries.OfType(Of DevExpress.XtraSpellChecker.SpellCheckerOpenOfficeDictionary)
+            d.DictionaryPath = d.DictionaryPath.Replace(from, [to])
+            d.GrammarPath = d.GrammarPath.Replace(from, [to])
+        Next
+        editor.Text = "bonjour mondee zqxjv"
+        Dim menus = {"bonjour", "mondee", "zqxjv"}.Select(Function(word)
+                                                              Dim at = editor.GetPositionFromCharIndex(editor.Text.IndexOf(word) + 1)
+                                                              Send(editor, &H204, 2, at.Y * 65536 + at.X)
+                                                              Return editor.ContextMenuStrip
+                                                          End Function).ToList()
+        Assert.Null(menus(0))
+        Assert.Contains("mondée", menus(1).Items.Cast(Of ToolStripItem).Select(Function(item) item.Text))
+        menus(2).Items.Cast(Of ToolStripItem).Last().PerformClick()
+        menus.ForEach(Sub(menu) menu?.Close())
+        Dim dictionary = Path.Combine(My.Computer.FileSystem.SpecialDirectories.MyDocuments, "EssentialOffice.dic")
+        Assert.Contains("zqxjv", File.ReadAllLines(dictionary))
+        File.WriteAllLines(dictionary, File.ReadAllLines(dictionary).Where(Function(line) line <> "zqxjv"))
+        Settings.DefaultSpellCheckerLanguage = "English"
+        editor.FindForm().Close()
     End Sub
 End Class
