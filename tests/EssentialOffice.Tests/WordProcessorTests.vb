@@ -50,7 +50,7 @@ Public Class WordProcessorTests
         ' Word 97-2003: an 8-bit piece and a UTF-16 piece in the piece table of the 1Table stream.
         Dim word(2047) As Byte, table(32) As Byte
         Put(word, 0, &HA5EC, 10, &H200, 32, 14, 62, 22, 76, 21)
-        Encoding.ASCII.GetBytes("Binary one" & vbCr).CopyTo(word, 1024)
+        Encoding.ASCII.GetBytes("Bin one" & vbCr).CopyTo(word, 1024)
         Encoding.Unicode.GetBytes("zwei drei" & vbCr).CopyTo(word, 1200)
         Put(table, 0, 2, 1, 28, 9, 11, 13, 21, 19, &H40000800, 27, 1200)
         Using root = RootStorage.Create(doc)
@@ -65,7 +65,7 @@ Public Class WordProcessorTests
             Dim content = Encoding.UTF8.GetBytes("<o:document-content xmlns:o=""urn:oasis:names:tc:opendocument:xmlns:office:1.0"" xmlns:t=""urn:oasis:names:tc:opendocument:xmlns:text:1.0""><o:body><o:text><t:h>Head</t:h><t:p>A<t:s t:c=""2""/><t:span>b</t:span><t:tab/>c</t:p></o:text></o:body></o:document-content>")
             zip.Write(content, 0, content.Length)
         End Using
-        For Each c In {Tuple.Create(doc, DocumentFormat.Doc, "Binary one" & vbLf & "zwei drei"),
+        For Each c In {Tuple.Create(doc, DocumentFormat.Doc, "Bin one" & vbLf & "zwei drei"),
                        Tuple.Create(odt, DocumentFormat.OpenDocument, "Head" & vbLf & "A  b" & vbTab & "c")}
             Editor.LoadDocument(c.Item1, c.Item2)
             Assert.Equal(c.Item3, Editor.Text)
@@ -157,6 +157,7 @@ Public Class WordProcessorTests
         Assert.False(f.IsDisposed)
         Answering(Sub() f.Close(), Answer("Unsaved Document", DialogResult.No))
         Assert.True(f.IsDisposed)
+        Editor.Modified = False
     End Sub
 
     Private Function Restarted() As XtraUserControl_WP
