@@ -178,6 +178,7 @@ Namespace DevExpress.XtraRichEdit
             Else
                 Text = body
             End If
+            [Select](0, 0)
             ClearUndo()
             replacing = False
             lastText = Text
