@@ -38,12 +38,13 @@ Public Class MainWindowTests
 
     <Fact>
     Public Sub IsOnScreenNeedsTheGivenShareVisible()
-        Dim f As New Form1()
+        Dim f As Form1 = ShownForm1()
         Dim area As Rectangle = Screen.PrimaryScreen.WorkingArea
         Assert.True(f.IsOnScreen(area.Location, New Size(100, 100)))
         Assert.False(f.IsOnScreen(New Point(area.Right - 10, area.Top), New Size(100, 100)))
         Assert.True(f.IsOnScreen(New Point(area.Right - 10, area.Top), New Size(100, 100), 0.1))
         Assert.False(f.IsOnScreen(New Point(-5000, -5000), New Size(100, 100)))
+        f.Close()
     End Sub
 
     <Fact>

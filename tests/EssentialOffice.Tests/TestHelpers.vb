@@ -3,8 +3,8 @@
 ''' <summary>Helpers shared by the tests: answering the program's modal boxes as a user would.</summary>
 Public Module TestHelpers
     ''' <summary>
-    ''' Runs action; while it runs, each modal window whose title is one of the given captions is
-    ''' answered with the paired result, in order. Returns the captions that were seen.
+    ''' Runs action; while it runs, each modal window whose title is the next given caption is answered
+    ''' with the paired result. Returns the captions of the questions that were seen.
     ''' </summary>
     Public Function Answering(action As Action, ParamArray answers As Tuple(Of String, DialogResult)()) As List(Of String)
         Dim seen As New List(Of String)
@@ -15,6 +15,10 @@ Public Module TestHelpers
                                        If f.Modal AndAlso pending.Count > 0 AndAlso f.Text = pending.Peek().Item1 Then
                                            seen.Add(f.Text)
                                            f.DialogResult = pending.Dequeue().Item2
+                                       ElseIf f.Modal AndAlso f.Text.StartsWith("Unsaved ") Then
+                                           ' An unexpected question is seen and answered No rather than left waiting.
+                                           seen.Add(f.Text)
+                                           f.DialogResult = DialogResult.No
                                        End If
                                    Next
                                End Sub
@@ -34,7 +38,13 @@ Public Module TestHelpers
     ''' </summary>
     Public Function ShownForm1() As Form1
         Dim f As New Form1()
-        AddHandler f.FormClosed, Sub() f.PanelControl1.Controls.Clear()
+        AddHandler f.FormClosed, Sub()
+                                     f.PanelControl1.Controls.Clear()
+                                     ' The program ends with its window, unsaved work and all; the next window starts clean.
+                                     XtraUserControl_WP.Instance.RichEditControl1.Modified = False
+                                     XtraUserControl_SS.Instance.SpreadsheetControl1.Modified = False
+                                     XtraUserControl_CAL.Instance.CalendarNeedsSaving = False
+                                 End Sub
         f.Show()
         Application.DoEvents()
         Return f
