@@ -107,7 +107,7 @@ Namespace DevExpress.XtraScheduler
     Public Class SchedulerControl
         Inherits UserControl
         ' Mono draws no days on a MonthCalendar with a font above 8 points.
-        Private WithEvents Calendar As New MonthCalendar With {.MaxSelectionCount = 1, .Font = New Font(Font.FontFamily, 8)}
+        Private WithEvents Calendar As New MonthCalendar With {.Dock = DockStyle.Left, .MaxSelectionCount = 1, .Font = New Font(Font.FontFamily, 8)}
         Private WithEvents List As New ListBox With {.Dock = DockStyle.Fill, .IntegralHeight = False, .ContextMenuStrip = New ContextMenuStrip}
         Private WithEvents _storage As SchedulerStorage
 
@@ -115,8 +115,7 @@ Namespace DevExpress.XtraScheduler
             List.ContextMenuStrip.Items.Add("New Appointment", Nothing, Sub() EditAppointment(Nothing))
             List.ContextMenuStrip.Items.Add("Open", Nothing, Sub() EditAppointment(List.SelectedItem))
             List.ContextMenuStrip.Items.Add("Delete", Nothing, Sub() Storage.Appointments.Remove(List.SelectedItem))
-            Controls.AddRange({List, New Panel With {.Dock = DockStyle.Left, .Width = Calendar.Width + 8}})
-            Controls(1).Controls.Add(Calendar)
+            Controls.AddRange({List, Calendar})
         End Sub
 
         Public Property Storage As SchedulerStorage
@@ -147,14 +146,15 @@ Namespace DevExpress.XtraScheduler
 
         Private Sub EditAppointment(apt As Appointment)
             Dim nine As Date = Calendar.SelectionStart.Date.AddHours(9)
-            Dim subject As New TextBox With {.Dock = DockStyle.Top, .Text = apt?.Subject}
-            Dim start As New DateTimePicker With {.Dock = DockStyle.Top, .Format = DateTimePickerFormat.Custom, .CustomFormat = "yyyy-MM-dd HH:mm", .Value = If(apt?.Start, nine)}
-            Dim finish As New DateTimePicker With {.Dock = DockStyle.Top, .Format = DateTimePickerFormat.Custom, .CustomFormat = start.CustomFormat, .Value = If(apt?.End, nine.AddHours(1))}
-            Dim ok As New Button With {.Text = "OK", .DialogResult = DialogResult.OK, .Dock = DockStyle.Bottom}
-            Dim cancel As New Button With {.Text = "Cancel", .DialogResult = DialogResult.Cancel, .Dock = DockStyle.Bottom}
-            Using form As New Form With {.Text = "Appointment", .AcceptButton = ok, .CancelButton = cancel, .ClientSize = New Size(280, 200), .FormBorderStyle = FormBorderStyle.FixedDialog, .StartPosition = FormStartPosition.CenterParent}
-                form.Controls.AddRange({ok, cancel, finish, New Label With {.Text = "End", .Dock = DockStyle.Top}, start, New Label With {.Text = "Start", .Dock = DockStyle.Top}, subject, New Label With {.Text = "Subject", .Dock = DockStyle.Top}})
-                form.ActiveControl = subject
+            Dim subject As New TextBox With {.Width = 250, .Text = apt?.Subject}
+            Dim start As New DateTimePicker With {.Width = 250, .Format = DateTimePickerFormat.Custom, .CustomFormat = "yyyy-MM-dd HH:mm", .Value = If(apt?.Start, nine)}
+            Dim finish As New DateTimePicker With {.Width = 250, .Format = DateTimePickerFormat.Custom, .CustomFormat = start.CustomFormat, .Value = If(apt?.End, nine.AddHours(1))}
+            Dim ok As New Button With {.Text = "OK", .DialogResult = DialogResult.OK}
+            Dim cancel As New Button With {.Text = "Cancel", .DialogResult = DialogResult.Cancel}
+            Dim fields As New FlowLayoutPanel With {.Dock = DockStyle.Fill, .FlowDirection = FlowDirection.TopDown}
+            fields.Controls.AddRange({New Label With {.Text = "Subject"}, subject, New Label With {.Text = "Start"}, start, New Label With {.Text = "End"}, finish, ok, cancel})
+            Using form As New Form With {.Text = "Appointment", .AcceptButton = ok, .CancelButton = cancel, .ClientSize = New Size(270, 250), .FormBorderStyle = FormBorderStyle.FixedDialog, .StartPosition = FormStartPosition.CenterParent}
+                form.Controls.Add(fields)
                 If form.ShowDialog(Me) <> DialogResult.OK Then Return
                 If apt Is Nothing Then
                     Storage.Appointments.Add(New Appointment With {.Subject = subject.Text, .Start = start.Value, .End = finish.Value})
