@@ -1,0 +1,114 @@
+Imports System.Xml.Linq
+Imports DevExpress.XtraScheduler
+
+''' <summary>The Calendar page: the unsaved-calendar prompt, the default calendar and the rules under them.</summary>
+Public Class CalendarTests
+    Implements IDisposable
+
+    Private Shared ReadOnly Settings As Essential_Office.My.MySettings = Essential_Office.My.MySettings.Default
+    ''' <summary>In a folder of its own: Mono's file dialogs take a while to list a full one.</summary>
+    Private ReadOnly Saved As String = Path.Combine(Directory.CreateDirectory(Path.Combine(Path.GetTempPath(), Path.GetRandomFileName())).FullName, "calendar.xml")
+
+    ''' <summary>Each test starts, as a new start of the app would, with a new page.</summary>
+    Public Sub New()
+        XtraUserControl_CAL.Instance.Dispose()
+        Settings.DefaultCalendarFile = Saved
+    End Sub
+
+    Public Sub Dispose() Implements IDisposable.Dispose
+        XtraUserControl_CAL.Instance.Dispose()
+        Settings.DefaultCalendarFile = ""
+        Settings.Save()
+        Directory.Delete(Path.GetDirectoryName(Saved), True)
+    End Sub
+
+    Private ReadOnly Property Appointments As AppointmentStorage
+        Get
+            Return XtraUserControl_CAL.Instance.SchedulerStorage1.Appointments
+        End Get
+    End Property
+
+    ''' <summary>Runs action, pressing a button of the file dialog it shows: Mono's ignore a DialogResult set from outside.</summary>
+    Private Shared Sub Pressing(caption As String, button As String, action As Action)
+        Dim timer As New Timer With {.Interval = 50}
+        AddHandler timer.Tick, Sub()
+                                   For Each f In Application.OpenForms.Cast(Of Form).Where(Function(x) x.Text = caption).ToList()
+                                       timer.Stop()
+                                       f.Controls.OfType(Of Button).First(Function(b) b.Text = button).PerformClick()
+                                   Next
+                               End Sub
+        timer.Start()
+        action()
+        timer.Dispose()
+    End Sub
+
+    Private Function OpenCalendar() As Form1
+        Dim f As Form1 = ShownForm1()
+        f.NavBarItem_Calendar.Links(0).PerformClick()
+        Return f
+    End Function
+
+    ''' <summary>Opens the Calendar page, adds two appointments and closes: Cancel keeps it open, Yes saves and the app ends.</summary>
+    Private Sub SaveTwoAppointments()
+        Dim f As Form1 = OpenCalendar()
+        Appointments.Add(New Appointment With {.Subject = "Dentist", .Start = #2026-12-16 09:00#, .End = #2026-12-16 10:00#})
+        Appointments.Add(New Appointment With {.Subject = "Team <meeting> & lunch", .Start = #2026-12-17 13:00#, .End = #2026-12-17 14:30#})
+        Assert.Equal({"Unsaved Calendar"}, Answering(AddressOf f.Close, Answer("Unsaved Calendar", DialogResult.Cancel)))
+        Assert.False(f.IsDisposed)
+        Answering(Sub() Pressing("Save As", "Save", AddressOf f.Close), Answer("Unsaved Calendar", DialogResult.Yes))
+        Assert.True(f.IsDisposed)
+        XtraUserControl_CAL.Instance.Dispose()
+    End Sub
+
+    <Fact>
+    Public Sub ClosingWithNewAppointmentsSavesThemOnYes()
+        SaveTwoAppointments()
+        Assert.Equal({"Dentist", "Team <meeting> & lunch"}, XElement.Load(Saved).Elements.Select(Function(x) x.@Subject))
+    End Sub
+
+    <Fact>
+    Public Sub DefaultCalendarIsShownAfterARestart()
+        SaveTwoAppointments()
+        Settings.DefaultCalendarFile = ""
+        Dim f As Form1 = ShownForm1()
+        f.NavBarItem_Options.Links(0).PerformClick()
+        Dim options As XtraUserControl_OPT = XtraUserControl_OPT.Instance
+        options.XtraOpenFileDialog1.FileName = Saved
+        Pressing("Open", "Open", AddressOf options.btnSetDefaultCalendar.PerformClick)
+        options.btnSaveChanges.PerformClick()
+        f.Close()
+        Settings.Reload()
+
+        f = OpenCalendar()
+        Assert.Equal({"Dentist", "Team <meeting> & lunch"}, Appointments.Select(Function(a) a.Subject))
+        Assert.Empty(Answering(AddressOf f.Close, Answer("Unsaved Calendar", DialogResult.Cancel)))
+        Assert.True(f.IsDisposed)
+    End Sub
+
+    <Fact>
+    Public Sub XmlRoundTripKeepsEachAppointmentAndLoadReplacesTheList()
+        Appointments.Add(New Appointment With {.Subject = "Dentist", .Start = #2026-12-16 09:00#, .End = #2026-12-16 10:15#})
+        Appointments.Add(New Appointment With {.Subject = "", .Start = #2026-12-31 23:00#, .End = #2027-01-01 01:00#})
+        Dim before = Appointments.Select(Function(a) (a.Subject, a.Start, a.End)).ToList()
+        Appointments.SaveToXml(Saved)
+        Appointments.RemoveAt(0)
+        Appointments.LoadFromXml(Saved)
+        Assert.Equal(before, Appointments.Select(Function(a) (a.Subject, a.Start, a.End)))
+    End Sub
+
+    <Fact>
+    Public Sub ChangingOrDeletingAnAppointmentNeedsSavingButLoadingDoesNot()
+        SaveTwoAppointments()
+        Dim f As Form1 = OpenCalendar()
+        Dim page As XtraUserControl_CAL = XtraUserControl_CAL.Instance
+        Assert.False(page.CalendarNeedsSaving)
+        Appointments(0).End = #2026-12-16 11:00#
+        Assert.True(page.CalendarNeedsSaving)
+        page.CalendarNeedsSaving = False
+        Appointments.RemoveAt(1)
+        Assert.True(page.CalendarNeedsSaving)
+        Answering(AddressOf f.Close, Answer("Unsaved Calendar", DialogResult.No))
+        Assert.True(f.IsDisposed)
+        Assert.Equal(2, XElement.Load(Saved).Elements.Count)
+    End Sub
+End Class
