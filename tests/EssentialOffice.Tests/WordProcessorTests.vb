@@ -1,0 +1,214 @@
+Imports System.Text
+Imports DevExpress.XtraBars.Ribbon
+Imports DevExpress.XtraRichEdit
+Imports Essential_Office.My
+Imports ICSharpCode.SharpZipLib.Zip
+Imports OpenMcdf
+
+Public Class WordProcessorTests
+    Private Shared ReadOnly Settings As MySettings = MySettings.Default
+    Private Shared ReadOnly Page As XtraUserControl_WP = XtraUserControl_WP.Instance
+    Private Shared ReadOnly Editor As RichEditControl = Page.RichEditControl1
+    Private ReadOnly folder As String = Path.GetTempPath()
+
+    Private Function Shown() As Form1
+        Editor.Modified = False
+        Dim f As Form1 = ShownForm1()
+        f.NavBarItem_WordProcessor.Links(0).PerformClick()
+        Editor.CreateNewDocument(True)
+        Return f
+    End Function
+
+    Private Sub Close(f As Form1)
+        Editor.Modified = False
+        f.Close()
+    End Sub
+
+    Private Sub Send(editor As RichEditControl, code As Integer, wParam As Integer, Optional lParam As Integer = 0)
+        GetType(Control).GetMethod("WndProc", Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic).Invoke(editor, {Message.Create(editor.Handle, code, New IntPtr(wParam), New IntPtr(lParam))})
+    End Sub
+
+    Private Sub Put(bytes As Byte(), ParamArray pairs As Integer())
+        For i = 0 To pairs.Length - 1 Step 2
+            BitConverter.GetBytes(pairs(i + 1)).CopyTo(bytes, pairs(i))
+        Next
+    End Sub
+
+    Private Sub SaveAndReopen(file As String, kind As DocumentFormat)
+        Editor.Options.DocumentSaveOptions.CurrentFileName = file
+        Editor.Options.DocumentSaveOptions.CurrentFormat = kind
+        Editor.SaveDocument()
+        Assert.False(Editor.Modified)
+        Editor.CreateNewDocument(True)
+        Editor.LoadDocument(file, kind)
+    End Sub
+
+    <Fact>
+    Public Sub FilesOpenWithTheirText()
+        Dim f = Shown()
+        Dim doc = folder & "a.doc", odt = folder & "a.odt"
+        ' Word 97-2003: an 8-bit piece and a UTF-16 piece in the piece table of the 1Table stream.
+        Dim word(2047) As Byte, table(32) As Byte
+        Put(word, 0, &HA5EC, 10, &H200, 32, 14, 62, 22, 76, 21)
+        Encoding.ASCII.GetBytes("Binary one" & vbCr).CopyTo(word, 1024)
+        Encoding.Unicode.GetBytes("zwei drei" & vbCr).CopyTo(word, 1200)
+        Put(table, 0, 2, 1, 28, 9, 11, 13, 21, 19, &H40000800, 27, 1200)
+        Using root = RootStorage.Create(doc)
+            For Each part In {Tuple.Create("WordDocument", word), Tuple.Create("1Table", table)}
+                Using stream = root.CreateStream(part.Item1)
+                    stream.Write(part.Item2, 0, part.Item2.Length)
+                End Using
+            Next
+        End Using
+        Using zip As New ZipOutputStream(File.Create(odt))
+            zip.PutNextEntry(New ZipEntry("content.xml"))
+            Dim content = Encoding.UTF8.GetBytes("<o:document-content xmlns:o=""urn:oasis:names:tc:opendocument:xmlns:office:1.0"" xmlns:t=""urn:oasis:names:tc:opendocument:xmlns:text:1.0""><o:body><o:text><t:h>Head</t:h><t:p>A<t:s t:c=""2""/><t:span>b</t:span><t:tab/>c</t:p></o:text></o:body></o:document-content>")
+            zip.Write(content, 0, content.Length)
+        End Using
+        For Each c In {Tuple.Create(doc, DocumentFormat.Doc, "Binary one" & vbLf & "zwei drei"),
+                       Tuple.Create(odt, DocumentFormat.OpenDocument, "Head" & vbLf & "A  b" & vbTab & "c")}
+            Editor.LoadDocument(c.Item1, c.Item2)
+            Assert.Equal(c.Item3, Editor.Text)
+            Assert.Equal("Words: 4", Page.BarStaticItem_WordCount.Caption)
+        Next
+        Close(f)
+    End Sub
+
+    <Fact>
+    Public Sub NewDocumentTakesTheDefaults()
+        Settings.DefaultFontSize = 15
+        Dim f = Shown()
+        Assert.Equal(15, Editor.Font.SizeInPoints)
+        Assert.Equal(DevExpress.Drawing.Printing.DXPaperKind.A4, Editor.Document.Sections(0).Page.PaperKind)
+        Assert.Equal(Settings.WPPageColour.ToArgb(), Editor.BackColor.ToArgb())
+        Assert.Equal(Settings.WPFontColour.ToArgb(), Editor.ForeColor.ToArgb())
+        Assert.False(Editor.CanUndo)
+        Settings.DefaultFontSize = 11
+        Close(f)
+    End Sub
+
+    <Fact>
+    Public Sub StatusBarFollowsTextAndCaret()
+        Dim f = Shown()
+        Editor.Text = "one  two" & vbLf & "three-four five " & String.Join(" ", Enumerable.Repeat("word", 2000))
+        Assert.Equal("Words: 2004", Page.BarStaticItem_WordCount.Caption)
+        Assert.Matches("^Page: 1/[3-9]$", Page.BarStaticItem_PageCount.Caption)
+        Editor.Select(12, 0)
+        Assert.Equal("Line: 2", Page.BarStaticItem_Line.Caption)
+        Assert.Equal("Column: 4", Page.BarStaticItem_Column.Caption)
+        Editor.Select(200, 0)
+        Assert.Matches("^Line: [3-9]$", Page.BarStaticItem_Line.Caption)
+        Editor.Select(Editor.TextLength, 0)
+        Assert.Matches("^Page: (\d)/\1$", Page.BarStaticItem_PageCount.Caption)
+        Close(f)
+    End Sub
+
+    <Fact>
+    Public Sub InsertKeyTogglesOvertype()
+        Dim f = Shown()
+        Editor.Text = "abc"
+        Editor.Select(0, 0)
+        Send(Editor, &H100, Keys.Insert)
+        Assert.Equal("OVERTYPE", Page.BarStaticItem_Insert.Caption)
+        Send(Editor, &H100, Keys.X)
+        Send(Editor, &H102, AscW("X"c))
+        Assert.Equal("Xbc", Editor.Text)
+        Send(Editor, &H100, Keys.Insert)
+        Assert.Equal("INSERT", Page.BarStaticItem_Insert.Caption)
+        Close(f)
+    End Sub
+
+    <Fact>
+    Public Sub EachFormatSavesAndReopens()
+        Dim f = Shown()
+        For Each kind In {DocumentFormat.Doc, DocumentFormat.OpenXml, DocumentFormat.Rtf, DocumentFormat.OpenDocument}
+            Editor.Text = "Tab" & vbTab & "and  two" & vbLf & "  lines é"
+            SaveAndReopen(folder & "b" & kind.ToString(), kind)
+            Assert.Equal("Tab" & vbTab & "and  two" & vbLf & "  lines é", Editor.Text)
+        Next
+        Close(f)
+    End Sub
+
+    <Fact>
+    Public Sub SavingAndClosingTheDocument()
+        Dim f = Shown()
+        Editor.Text = "unsaved"
+        Assert.Equal({"Save As"}, Answering(Sub() Editor.SaveDocument(), Answer("Save As", DialogResult.Cancel)))
+        Assert.True(Editor.Modified)
+        Dim file = folder & "c.docx"
+        SaveAndReopen(file, DocumentFormat.OpenXml)
+        Editor.Text = "saved"
+        Answering(Sub() Page.FileCloseButton_WordProcessor.PerformClick(), Answer("Unsaved Document", DialogResult.Yes))
+        Assert.Equal("", Editor.Text)
+        Editor.LoadDocument(file, DocumentFormat.OpenXml)
+        Assert.Equal("saved", Editor.Text)
+        Editor.Text = "dropped"
+        Answering(Sub() Page.FileCloseButton_WordProcessor.PerformClick(), Answer("Unsaved Document", DialogResult.No))
+        Assert.Equal("", Editor.Text)
+        Assert.False(Editor.Modified)
+        Close(f)
+    End Sub
+
+    <Fact>
+    Public Sub ClosingTheAppAsks()
+        Dim f = Shown()
+        Editor.Text = "changed"
+        Answering(Sub() f.Close(), Answer("Unsaved Document", DialogResult.Cancel))
+        Assert.False(f.IsDisposed)
+        Answering(Sub() f.Close(), Answer("Unsaved Document", DialogResult.No))
+        Assert.True(f.IsDisposed)
+    End Sub
+
+    Private Function Restarted() As XtraUserControl_WP
+        Dim again As New XtraUserControl_WP()
+        Dim host As New Form()
+        host.Controls.Add(again)
+        host.Show()
+        Return again
+    End Function
+
+    <Fact>
+    Public Sub RibbonAndViewAreRemembered()
+        Dim f = Shown()
+        Page.RibbonControl1.Minimized = True
+        Page.RibbonControl1.ToolbarLocation = RibbonQuickAccessToolbarLocation.Hidden
+        Editor.ActiveViewType = RichEditViewType.Draft
+        Close(f)
+        Settings.Reload()
+        Dim again = Restarted()
+        Assert.True(again.RibbonControl1.Minimized)
+        Assert.Equal(RibbonQuickAccessToolbarLocation.Hidden, again.RibbonControl1.ToolbarLocation)
+        Assert.Equal(RichEditViewType.Draft, again.RichEditControl1.ActiveViewType)
+        again.RibbonControl1.Minimized = False
+        again.RibbonControl1.ToolbarLocation = RibbonQuickAccessToolbarLocation.Default
+        again.RichEditControl1.ActiveViewType = RichEditViewType.PrintLayout
+        again.ParentForm.Close()
+    End Sub
+
+    <Fact>
+    Public Sub SpellingInTheOptionsLanguage()
+        Settings.DefaultSpellCheckerLanguage = "French"
+        Dim again = Restarted(), editor = again.RichEditControl1
+        ' The test host starts elsewhere; the dictionaries are in the tests' output.
+        Dim from = System.Windows.Forms.Application.StartupPath, [to] = AppDomain.CurrentDomain.BaseDirectory
+        For Each d In again.SpellChecker1.Dictionaries.OfType(Of DevExpress.XtraSpellChecker.SpellCheckerOpenOfficeDictionary)
+            d.DictionaryPath = d.DictionaryPath.Replace(from, [to])
+            d.GrammarPath = d.GrammarPath.Replace(from, [to])
+        Next
+        editor.Text = "bonjour mondee zqxjv"
+        Dim menus = {"bonjour", "mondee", "zqxjv"}.Select(Function(word)
+                                                              Dim at = editor.GetPositionFromCharIndex(editor.Text.IndexOf(word) + 1)
+                                                              Send(editor, &H204, 2, at.Y * 65536 + at.X)
+                                                              Return editor.ContextMenuStrip
+                                                          End Function).ToList()
+        Assert.Null(menus(0))
+        Assert.Contains("mondée", menus(1).Items.Cast(Of ToolStripItem).Select(Function(item) item.Text))
+        menus(2).Items.Cast(Of ToolStripItem).Last().PerformClick()
+        menus.ForEach(Sub(menu) menu?.Close())
+        Dim dictionary = Path.Combine(My.Computer.FileSystem.SpecialDirectories.MyDocuments, "EssentialOffice.dic")
+        Assert.Contains("zqxjv", File.ReadAllLines(dictionary))
+        File.WriteAllLines(dictionary, File.ReadAllLines(dictionary).Where(Function(line) line <> "zqxjv"))
+        Settings.DefaultSpellCheckerLanguage = "English"
+        editor.FindForm().Close()
+    End Sub
+End Class
