@@ -114,7 +114,7 @@ Namespace DevExpress.XtraDiagram
 
         Public Sub SaveFile()
             If _fileName Is Nothing Then
-                Using dialog As New SaveFileDialog With {.Filter = "Diagram (*.xml)|*.xml", .DefaultExt = "xml"}
+                Using dialog As New SaveFileDialog With {.Filter = "Diagram (*.xml)|*.xml", .InitialDirectory = Environment.GetFolderPath(Environment.SpecialFolder.MyDocuments), .DefaultExt = "xml"}
                     If dialog.ShowDialog() <> DialogResult.OK Then Return
                     _fileName = dialog.FileName
                 End Using

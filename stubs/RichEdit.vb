@@ -151,7 +151,7 @@ Namespace DevExpress.XtraRichEdit
         Public Sub SaveDocument()
             Dim save = Options.DocumentSaveOptions
             If save.CurrentFileName = "" Then
-                Using dialog As New SaveFileDialog With {.Filter = Filter, .FilterIndex = Array.IndexOf(Formats, save.DefaultFormat) + 1}
+                Using dialog As New SaveFileDialog With {.Filter = Filter, .InitialDirectory = Environment.GetFolderPath(Environment.SpecialFolder.MyDocuments), .FilterIndex = Array.IndexOf(Formats, save.DefaultFormat) + 1}
                     If dialog.ShowDialog() <> DialogResult.OK Then Return
                     save.CurrentFileName = dialog.FileName
                     save.CurrentFormat = Formats(dialog.FilterIndex - 1)

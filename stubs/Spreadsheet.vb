@@ -133,7 +133,7 @@ Namespace DevExpress.XtraSpreadsheet
 
         Friend Sub SaveDocument()
             If FileName Is Nothing Then
-                Using dialog As New SaveFileDialog With {.Filter = "Excel Workbook (*.xlsx)|*.xlsx|CSV (Comma delimited) (*.csv)|*.csv"}
+                Using dialog As New SaveFileDialog With {.Filter = "Excel Workbook (*.xlsx)|*.xlsx|CSV (Comma delimited) (*.csv)|*.csv", .InitialDirectory = Environment.GetFolderPath(Environment.SpecialFolder.MyDocuments)}
                     If dialog.ShowDialog() <> DialogResult.OK Then Return
                     FileName = dialog.FileName
                     Format = If(dialog.FilterIndex = 2, DocumentFormat.Csv, DocumentFormat.OpenXml)

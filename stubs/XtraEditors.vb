@@ -139,6 +139,10 @@ Namespace DevExpress.XtraEditors
         Inherits Label
         Public ReadOnly Property Appearance As New AppearanceObject
         Public Shadows Property BorderStyle As Controls.BorderStyles
+
+        Public Sub New()
+            AutoSize = True
+        End Sub
     End Class
 
     Public Class SimpleButton
