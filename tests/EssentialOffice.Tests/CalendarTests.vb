@@ -6,12 +6,16 @@ Public Class CalendarTests
     Implements IDisposable
 
     Private Shared ReadOnly Settings As Essential_Office.My.MySettings = Essential_Office.My.MySettings.Default
-    ''' <summary>In a folder of its own: Mono's file dialogs take a while to list a full one.</summary>
-    Private ReadOnly Saved As String = Path.Combine(Directory.CreateDirectory(Path.Combine(Path.GetTempPath(), Path.GetRandomFileName())).FullName, "calendar.xml")
+    ''' <summary>
+    ''' In a folder of its own that stays: Mono's file dialogs take a while to list a full folder, and
+    ''' reopen in the last one used, failing when it is gone.
+    ''' </summary>
+    Private ReadOnly Saved As String = Path.Combine(Directory.CreateDirectory(Path.Combine(Path.GetTempPath(), "EssentialOffice.CalendarTests")).FullName, "calendar.xml")
 
     ''' <summary>Each test starts, as a new start of the app would, with a new page.</summary>
     Public Sub New()
         XtraUserControl_CAL.Instance.Dispose()
+        File.Delete(Saved)
         Settings.DefaultCalendarFile = Saved
     End Sub
 
@@ -19,7 +23,7 @@ Public Class CalendarTests
         XtraUserControl_CAL.Instance.Dispose()
         Settings.DefaultCalendarFile = ""
         Settings.Save()
-        Directory.Delete(Path.GetDirectoryName(Saved), True)
+        File.Delete(Saved)
     End Sub
 
     Private ReadOnly Property Appointments As AppointmentStorage
