@@ -54,7 +54,8 @@ Public Class MainWindowTests
         Settings.DefaultFont = ""
         Settings.DefaultSpellCheckerLanguage = ""
         Settings.Save()
-        Dim f As Form1 = ShownForm1()
+        Dim f As New Form1()
+        f.Show()
         f.Close()
         Settings.Reload()
         Assert.False(Settings.SettingsUpdateRequired)

@@ -33,10 +33,12 @@ Public Module TestHelpers
     End Function
 
     ''' <summary>
-    ''' A shown main window. The pages are shared by every window, so they are taken out of this one
+    ''' A shown main window, not the first start. The pages are shared by every window, so they are taken out of this one
     ''' when it closes, before it disposes of its controls, and the next window can host them again.
     ''' </summary>
     Public Function ShownForm1() As Form1
+        ' A later start: the settings' one-time upgrade, which reloads them, has run already.
+        Essential_Office.My.MySettings.Default.SettingsUpdateRequired = False
         Dim f As New Form1()
         AddHandler f.FormClosed, Sub()
                                      f.PanelControl1.Controls.Clear()
