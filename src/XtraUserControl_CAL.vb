@@ -3,12 +3,10 @@ Imports DevExpress.XtraScheduler
 Public Class XtraUserControl_CAL
     Private Shared _instance As XtraUserControl_CAL
 
-    ''' <summary>
-    ''' Created on first access and reused; a new one replaces it after the main window disposed it.
-    ''' </summary>
+    ''' <summary>Created on first access and then reused, so every caller shares one page.</summary>
     Public Shared ReadOnly Property Instance() As XtraUserControl_CAL
         Get
-            If _instance Is Nothing OrElse _instance.IsDisposed Then
+            If _instance Is Nothing Then
                 _instance = New XtraUserControl_CAL
             End If
             Return _instance

@@ -14,16 +14,22 @@ Public Class CalendarTests
 
     ''' <summary>Each test starts, as a new start of the app would, with a new page.</summary>
     Public Sub New()
-        XtraUserControl_CAL.Instance.Dispose()
+        Restart()
         File.Delete(Saved)
         Settings.DefaultCalendarFile = Saved
     End Sub
 
     Public Sub Dispose() Implements IDisposable.Dispose
-        XtraUserControl_CAL.Instance.Dispose()
+        Restart()
         Settings.DefaultCalendarFile = ""
         Settings.Save()
         File.Delete(Saved)
+    End Sub
+
+    ''' <summary>Ends the page as the app's end would; the next Instance is a new page.</summary>
+    Private Shared Sub Restart()
+        XtraUserControl_CAL.Instance.Dispose()
+        GetType(XtraUserControl_CAL).GetField("_instance", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Static).SetValue(Nothing, Nothing)
     End Sub
 
     Private ReadOnly Property Appointments As AppointmentStorage
@@ -61,7 +67,7 @@ Public Class CalendarTests
         Assert.False(f.IsDisposed)
         Answering(Sub() Pressing("Save As", "Save", AddressOf f.Close), Answer("Unsaved Calendar", DialogResult.Yes))
         Assert.True(f.IsDisposed)
-        XtraUserControl_CAL.Instance.Dispose()
+        Restart()
     End Sub
 
     <Fact>
