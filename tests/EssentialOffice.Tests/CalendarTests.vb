@@ -38,20 +38,6 @@ Public Class CalendarTests
         End Get
     End Property
 
-    ''' <summary>Runs action, pressing a button of the file dialog it shows: Mono's ignore a DialogResult set from outside.</summary>
-    Private Shared Sub Pressing(caption As String, button As String, action As Action)
-        Dim timer As New Timer With {.Interval = 50}
-        AddHandler timer.Tick, Sub()
-                                   For Each f In Application.OpenForms.Cast(Of Form).Where(Function(x) x.Text = caption).ToList()
-                                       timer.Stop()
-                                       f.Controls.OfType(Of Button).First(Function(b) b.Text = button).PerformClick()
-                                   Next
-                               End Sub
-        timer.Start()
-        action()
-        timer.Dispose()
-    End Sub
-
     Private Function OpenCalendar() As Form1
         Dim f As Form1 = ShownForm1()
         f.NavBarItem_Calendar.Links(0).PerformClick()
@@ -65,7 +51,7 @@ Public Class CalendarTests
         Appointments.Add(New Appointment With {.Subject = "Team <meeting> & lunch", .Start = #2026-12-17 13:00#, .End = #2026-12-17 14:30#})
         Assert.Equal({"Unsaved Calendar"}, Answering(AddressOf f.Close, Answer("Unsaved Calendar", DialogResult.Cancel)))
         Assert.False(f.IsDisposed)
-        Answering(Sub() Pressing("Save As", "Save", AddressOf f.Close), Answer("Unsaved Calendar", DialogResult.Yes))
+        Answering(Sub() Accepting("Save As", AddressOf f.Close), Answer("Unsaved Calendar", DialogResult.Yes))
         Assert.True(f.IsDisposed)
         Restart()
     End Sub
@@ -84,7 +70,7 @@ Public Class CalendarTests
         f.NavBarItem_Options.Links(0).PerformClick()
         Dim options As XtraUserControl_OPT = XtraUserControl_OPT.Instance
         options.XtraOpenFileDialog1.FileName = Saved
-        Pressing("Open", "Open", AddressOf options.btnSetDefaultCalendar.PerformClick)
+        Accepting("Open", AddressOf options.btnSetDefaultCalendar.PerformClick)
         options.btnSaveChanges.PerformClick()
         f.Close()
         Settings.Reload()

@@ -26,25 +26,8 @@ Public Class DiagramTests
         Return shape
     End Function
 
-    ' Runs action, typing DiagramFile into the Save As dialog whenever it shows.
-    Private Shared Sub SavingAs(action As Action)
-        Dim timer As New Timer With {.Interval = 50}
-        AddHandler timer.Tick, Sub()
-                                   For Each dialog In Application.OpenForms.Cast(Of Form)().Where(Function(x) x.Modal AndAlso x.Text = "Save As").ToList()
-                                       dialog.Controls.OfType(Of ComboBox)().First(Function(c) c.DropDownStyle = ComboBoxStyle.DropDown).Text = DiagramFile
-                                       dialog.AcceptButton.PerformClick()
-                                   Next
-                               End Sub
-        timer.Start()
-        Try
-            action()
-        Finally
-            timer.Dispose()
-        End Try
-    End Sub
-
     Private Shared Sub CloseSaving(f As Form1)
-        SavingAs(Sub() Answering(AddressOf f.Close, Answer("Unsaved Diagram", DialogResult.Yes)))
+        Accepting("Save As", Sub() Answering(AddressOf f.Close, Answer("Unsaved Diagram", DialogResult.Yes)), DiagramFile)
     End Sub
 
     <Fact>
@@ -99,7 +82,7 @@ Public Class DiagramTests
     Public Sub MovingAShapeIsAChangeThatSavingClears()
         Dim f = DiagramPage()
         Dim shape = AddShape("Moved")
-        SavingAs(AddressOf Page.DiagramControl1.SaveFile)
+        Accepting("Save As", AddressOf Page.DiagramControl1.SaveFile, DiagramFile)
         Assert.False(Page.DiagramControl1.HasChanges)
         Raise(shape, "OnMouseDown", New MouseEventArgs(MouseButtons.Left, 1, 5, 5, 0))
         Raise(shape, "OnMouseMove", New MouseEventArgs(MouseButtons.Left, 0, 45, 5, 0))

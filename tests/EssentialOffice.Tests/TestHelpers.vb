@@ -33,6 +33,26 @@ Public Module TestHelpers
     End Function
 
     ''' <summary>
+    ''' Runs action; while it runs, each file dialog titled caption gets fileName typed in, when one is
+    ''' given, and its accept button pressed: Mono's file dialogs ignore a DialogResult set from outside.
+    ''' </summary>
+    Public Sub Accepting(caption As String, action As Action, Optional fileName As String = Nothing)
+        Dim timer As New Timer With {.Interval = 50}
+        AddHandler timer.Tick, Sub()
+                                   For Each dialog As Form In Application.OpenForms.Cast(Of Form).Where(Function(f) f.Modal AndAlso f.Text = caption).ToList()
+                                       If fileName IsNot Nothing Then dialog.Controls.OfType(Of ComboBox)().First(Function(c) c.DropDownStyle = ComboBoxStyle.DropDown).Text = fileName
+                                       dialog.AcceptButton.PerformClick()
+                                   Next
+                               End Sub
+        timer.Start()
+        Try
+            action()
+        Finally
+            timer.Dispose()
+        End Try
+    End Sub
+
+    ''' <summary>
     ''' A shown main window, not the first start. The pages are shared by every window, so they are taken out of this one
     ''' when it closes, before it disposes of its controls, and the next window can host them again.
     ''' </summary>
