@@ -1,4 +1,4 @@
-' Stand-in for DevExpress.XtraRichEdit, DevExpress.Office and DevExpress.Drawing.Printing: .docx through NPOI,
+' Stand-in for DevExpress.XtraRichEdit and DevExpress.Drawing.Printing: .docx through NPOI,
 ' .odt through System.IO.Compression, .rtf natively, .doc read through OpenMcdf and saved with an RTF body.
 Imports System.ComponentModel
 Imports System.IO.Compression
@@ -11,16 +11,6 @@ Imports DevExpress.XtraRichEdit.API.Layout
 Imports DevExpress.XtraRichEdit.API.Native
 Imports OpenMcdf
 Imports XWPFDocument = NPOI.XWPF.UserModel.XWPFDocument
-
-Namespace DevExpress.Office
-    Friend Class OfficeNamespace
-    End Class
-End Namespace
-
-Namespace DevExpress.XtraRichEdit.Layout
-    Friend Class LayoutNamespace
-    End Class
-End Namespace
 
 Namespace DevExpress.Drawing.Printing
     Public Enum DXPaperKind

@@ -168,8 +168,3 @@ Namespace DevExpress.XtraScheduler
         End Sub
     End Class
 End Namespace
-
-Namespace DevExpress.XtraScheduler.Commands
-    Public MustInherit Class SchedulerCommand
-    End Class
-End Namespace
