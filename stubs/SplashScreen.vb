@@ -27,8 +27,9 @@ Namespace DevExpress.XtraSplashScreen
 
         Public Sub New(parentForm As Form, splashFormType As Type, useFadeIn As Boolean, useFadeOut As Boolean)
             Dim splash As Form = CType(Activator.CreateInstance(splashFormType), Form)
+            splash.TopMost = True
             splash.Show()
-            splash.Refresh()
+            Application.DoEvents()
             AddHandler parentForm.Shown, Sub()
                                              Dim timer As New Timer With {.Interval = Math.Max(ClosingDelay, 1)}
                                              AddHandler timer.Tick, Sub()
