@@ -92,8 +92,7 @@ Namespace DevExpress.XtraRichEdit
         Private replacing As Boolean
         Private lastText As String = ""
         Private layoutKey As String
-        Private pages As List(Of LayoutPage)
-        Private ReadOnly widths As New Dictionary(Of String, Single)
+        Private lineStarts As List(Of Integer)
 
         Public Event InitializeDocument As EventHandler
         Public Event DocumentClosing As CancelEventHandler
@@ -144,7 +143,7 @@ Namespace DevExpress.XtraRichEdit
                 Using dialog As New SaveFileDialog With {.Filter = Filter, .InitialDirectory = Environment.GetFolderPath(Environment.SpecialFolder.MyDocuments), .FilterIndex = Array.IndexOf(Formats, save.DefaultFormat) + 1}
                     If dialog.ShowDialog() <> DialogResult.OK Then Return
                     save.CurrentFileName = dialog.FileName
-                    save.CurrentFormat = Formats(dialog.FilterIndex - 1)
+                    save.CurrentFormat = FormatOf(dialog)
                 End Using
             End If
             RaiseEvent BeforeExport(Me, New BeforeExportEventArgs)
@@ -152,11 +151,19 @@ Namespace DevExpress.XtraRichEdit
             Modified = False
         End Sub
 
+        ''' <summary>The chosen name's extension gives the format; a name without a known one takes the dialog's file type.</summary>
+        Private Shared Function FormatOf(dialog As FileDialog) As DocumentFormat
+            Dim index = Array.IndexOf({".doc", ".docx", ".rtf", ".odt"}, Path.GetExtension(dialog.FileName).ToLower())
+            Return Formats(If(index < 0, dialog.FilterIndex - 1, index))
+        End Function
+
         Private Function ReplaceDocument(raiseInitializeDocumentEvent As Boolean, body As String) As Boolean
             Dim closing As New CancelEventArgs
             RaiseEvent DocumentClosing(Me, closing)
             If closing.Cancel Then Return False
             replacing = True
+            ' Mono's Clear fails while text is selected.
+            [Select](0, 0)
             Clear()
             If raiseInitializeDocumentEvent Then RaiseEvent InitializeDocument(Me, EventArgs.Empty)
             If body.StartsWith("{\rtf") Then
@@ -191,7 +198,7 @@ Namespace DevExpress.XtraRichEdit
             Select Case e.KeyData
                 Case Keys.Control Or Keys.O
                     Using dialog As New OpenFileDialog With {.Filter = Filter}
-                        If dialog.ShowDialog() = DialogResult.OK Then LoadDocument(dialog.FileName, Formats(dialog.FilterIndex - 1))
+                        If dialog.ShowDialog() = DialogResult.OK Then LoadDocument(dialog.FileName, FormatOf(dialog))
                     End Using
                 Case Keys.Control Or Keys.S
                     SaveDocument()
@@ -229,37 +236,28 @@ Namespace DevExpress.XtraRichEdit
             replacing = False
         End Sub
 
-        ' Rows and pages from the text, the font and the page size less one-inch margins.
+        ' Rows are the lines as the editor shows them; a page holds as many as fit its height less one-inch margins.
         Friend Function LayoutPages() As List(Of LayoutPage)
             Dim paper = If(Document.Sections(0).Page.PaperKind = DXPaperKind.A4, New SizeF(595, 842), New SizeF(612, 792)) - New SizeF(144, 144)
-            Dim key = Text & Font.ToString() & paper.ToString()
-            If key = layoutKey Then Return pages
-            pages = New List(Of LayoutPage)
-            Dim rows As New List(Of LayoutRow), start = 0
-            Using bitmap As New Bitmap(1, 1), graphics = System.Drawing.Graphics.FromImage(bitmap)
-                graphics.PageUnit = GraphicsUnit.Point
-                For Each paragraph In Text.Split(ChrW(10))
-                    Dim rowStart = start, x = 0F
-                    For Each word As Match In Regex.Matches(paragraph, "\S+\s*|\s+")
-                        If Not widths.ContainsKey(word.Value) Then widths(word.Value) = graphics.MeasureString(word.Value, Font, PointF.Empty, StringFormat.GenericTypographic).Width
-                        If x > 0 AndAlso x + widths(word.Value) > paper.Width Then
-                            rows.Add(New LayoutRow(rowStart, start + word.Index - rowStart))
-                            rowStart = start + word.Index
-                            x = 0
-                        End If
-                        x += widths(word.Value)
-                    Next
-                    start += paragraph.Length + 1
-                    rows.Add(New LayoutRow(rowStart, start - rowStart))
-                Next
-                Dim rowsPerPage = Math.Max(1, CInt(Math.Floor(paper.Height / Font.GetHeight(graphics))))
-                For first = 0 To rows.Count - 1 Step rowsPerPage
-                    pages.Add(New LayoutPage(rows.Skip(first).Take(rowsPerPage).ToList()))
-                Next
-            End Using
-            If widths.Count > 10000 Then widths.Clear()
-            layoutKey = key
-            Return pages
+            Dim key = Text & Font.ToString() & ClientSize.Width
+            If key <> layoutKey Then
+                lineStarts = Enumerable.Range(0, GetLineFromCharIndex(TextLength) + 1).Select(AddressOf GetFirstCharIndexFromLine).Concat({TextLength + 1}).ToList()
+                layoutKey = key
+            End If
+            ' At the end of a wrapped line the caret's index is the next line's start; its own line takes it in.
+            Dim caret = CaretLine()
+            Dim rows = Enumerable.Range(0, lineStarts.Count - 1).Select(Function(line) New LayoutRow(lineStarts(line), lineStarts(line + 1) - lineStarts(line) + If(line = caret AndAlso lineStarts(line + 1) = SelectionStart, 1, 0))).ToList()
+            Dim rowsPerPage = Math.Max(1, CInt(Math.Floor(paper.Height / Font.GetHeight(72))))
+            Return Enumerable.Range(0, (rows.Count + rowsPerPage - 1) \ rowsPerPage).Select(Function(page) New LayoutPage(rows.Skip(page * rowsPerPage).Take(rowsPerPage).ToList())).ToList()
+        End Function
+
+        ' Mono's editor keeps the caret's line apart from its index; elsewhere the index gives it.
+        Private Function CaretLine() As Integer
+            Const Flags = Reflection.BindingFlags.Public Or Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance
+            Dim editor = GetType(TextBoxBase).GetField("document", Flags)?.GetValue(Me)
+            If editor Is Nothing Then Return GetLineFromCharIndex(SelectionStart)
+            Dim line = editor.GetType().GetProperty("CaretLine", Flags).GetValue(editor)
+            Return CInt(line.GetType().GetProperty("LineNo", Flags).GetValue(line)) - 1
         End Function
 
         Private Shared Function ReadBody(fileName As String, format As DocumentFormat) As String

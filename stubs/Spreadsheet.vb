@@ -136,7 +136,9 @@ Namespace DevExpress.XtraSpreadsheet
                 Using dialog As New SaveFileDialog With {.Filter = "Excel Workbook (*.xlsx)|*.xlsx|CSV (Comma delimited) (*.csv)|*.csv", .InitialDirectory = Environment.GetFolderPath(Environment.SpecialFolder.MyDocuments)}
                     If dialog.ShowDialog() <> DialogResult.OK Then Return
                     FileName = dialog.FileName
-                    Format = If(dialog.FilterIndex = 2, DocumentFormat.Csv, DocumentFormat.OpenXml)
+                    ' A name ending in .csv or .xlsx gives the format; any other name takes the file type.
+                    Dim extension = Path.GetExtension(FileName).ToLower()
+                    Format = If(extension = ".csv" OrElse extension <> ".xlsx" AndAlso dialog.FilterIndex = 2, DocumentFormat.Csv, DocumentFormat.OpenXml)
                 End Using
             End If
             If Format = DocumentFormat.Csv Then
@@ -177,8 +179,12 @@ Namespace DevExpress.XtraSpreadsheet
         Private Sub SheetBox_SelectedIndexChanged(sender As Object, e As EventArgs) Handles SheetBox.SelectedIndexChanged
             Book.SetActiveSheet(SheetBox.SelectedIndex)
             RowCount = 0
-            ColumnCount = Math.Max(26, Width(Sheet) + 1)
-            RowCount = Sheet.LastRowNum + 100
+            Grow(Math.Max(26, Width(Sheet) + 1), Sheet.LastRowNum + 100)
+        End Sub
+
+        Private Sub Grow(newColumnCount As Integer, newRowCount As Integer)
+            ColumnCount = newColumnCount
+            RowCount = newRowCount
             For Each column As DataGridViewColumn In Me.Columns
                 column.HeaderText = CellReference.ConvertNumToColString(column.Index)
                 column.SortMode = DataGridViewColumnSortMode.NotSortable
@@ -209,6 +215,19 @@ Namespace DevExpress.XtraSpreadsheet
             Sheet.ForceFormulaRecalculation = True
             Modified = True
             MyBase.OnCellValuePushed(e)
+        End Sub
+
+        ' A value going into the last row or column brings more rows or columns.
+        Protected Overrides Sub OnCellBeginEdit(e As DataGridViewCellCancelEventArgs)
+            If e.RowIndex = RowCount - 1 OrElse e.ColumnIndex = ColumnCount - 1 Then Grow(ColumnCount + If(e.ColumnIndex = ColumnCount - 1, 26, 0), RowCount + If(e.RowIndex = RowCount - 1, 100, 0))
+            MyBase.OnCellBeginEdit(e)
+        End Sub
+
+        ''' <summary>A formula cell shows its value and is edited as its formula.</summary>
+        Protected Overrides Sub OnEditingControlShowing(e As DataGridViewEditingControlShowingEventArgs)
+            Dim cell = Sheet.GetRow(CurrentCell.RowIndex)?.GetCell(CurrentCell.ColumnIndex)
+            If cell?.CellType = CellType.Formula Then e.Control.Text = "=" & cell.CellFormula
+            MyBase.OnEditingControlShowing(e)
         End Sub
 
         ''' <summary>A number is stored as a number, "=..." as a formula, anything else as text.</summary>
