@@ -112,6 +112,46 @@ Public Class SpreadsheetTests
         Close(f, DialogResult.No)
     End Sub
 
+    <Fact>
+    Public Sub AFormulaIsEditedAsItsFormula()
+        Dim f = Open(Sample("c.csv"), DocumentFormat.Csv)
+        Type(1, 2, "=A2*B2")
+        Sheet.EndEdit()
+        Assert.Equal("6", Sheet(2, 1).FormattedValue)
+        Sheet.BeginEdit(True)
+        Assert.Equal("=A2*B2", Sheet.EditingControl.Text)
+        Sheet.EditingControl.Text &= "*2"
+        Sheet.EndEdit()
+        Assert.Equal("12", Sheet(2, 1).FormattedValue)
+        Close(f, DialogResult.No)
+    End Sub
+
+    <Fact>
+    Public Sub TheGridGrowsAsItIsFilled()
+        Dim f = Open(Sample("c.csv"), DocumentFormat.Csv)
+        Dim lastRow = Sheet.RowCount - 1, lastColumn = Sheet.ColumnCount - 1
+        Type(lastRow, 0, "row")
+        Sheet.EndEdit()
+        Type(0, lastColumn, "column")
+        Sheet.EndEdit()
+        Assert.Equal("row", Sheet(0, lastRow).FormattedValue)
+        Assert.Equal("column", Sheet(lastColumn, 0).FormattedValue)
+        Assert.True(Sheet.RowCount > lastRow + 1)
+        Assert.Equal("AA", Sheet.Columns(lastColumn + 1).HeaderText)
+        Close(f, DialogResult.No)
+    End Sub
+
+    <Fact>
+    Public Sub SaveAsTakesTheFormatFromTheName()
+        Dim host As New Form(), page As New XtraUserControl_SS(), target = Path.Combine(Folder, "typed.csv")
+        host.Controls.Add(page)
+        host.Show()
+        page.SpreadsheetControl1(0, 0).Value = "typed"
+        Accepting("Save As", Sub() Call New Commands.SaveDocumentCommand(page.SpreadsheetControl1).Execute(), target)
+        Assert.Equal("typed", File.ReadAllText(target).Trim())
+        host.Close()
+    End Sub
+
     Public Sub Dispose() Implements IDisposable.Dispose
         Directory.Delete(Folder, True)
     End Sub

@@ -96,10 +96,35 @@ Public Class WordProcessorTests
         Editor.Select(12, 0)
         Assert.Equal("Line: 2", Page.BarStaticItem_Line.Caption)
         Assert.Equal("Column: 4", Page.BarStaticItem_Column.Caption)
-        Editor.Select(200, 0)
-        Assert.Matches("^Line: [3-9]$", Page.BarStaticItem_Line.Caption)
+        ' The paragraph's lines as the editor wraps them; End stays on its line.
+        Dim wrapped = Editor.GetFirstCharIndexFromLine(2)
+        Editor.Select(wrapped, 0)
+        Assert.Equal({"Line: 3", "Column: 1"}, {Page.BarStaticItem_Line.Caption, Page.BarStaticItem_Column.Caption})
+        Send(Editor, &H100, Keys.End)
+        Assert.Equal({"Line: 3", "Column: " & Editor.GetFirstCharIndexFromLine(3) - wrapped + 1}, {Page.BarStaticItem_Line.Caption, Page.BarStaticItem_Column.Caption})
         Editor.Select(Editor.TextLength, 0)
         Assert.Matches("^Page: (\d)/\1$", Page.BarStaticItem_PageCount.Caption)
+        Close(f)
+    End Sub
+
+    Private Declare Function XOpenDisplay Lib "libX11" (name As IntPtr) As IntPtr
+    Private Declare Function XkbLockModifiers Lib "libX11" (display As IntPtr, deviceSpec As UInteger, affect As UInteger, values As UInteger) As Boolean
+    Private Declare Function XSync Lib "libX11" (display As IntPtr, discard As Boolean) As Integer
+
+    <Fact>
+    Public Sub LockKeysShowInTheStatusBar()
+        Dim f = Shown(), display = XOpenDisplay(IntPtr.Zero)
+        For Each key In {Tuple.Create(2UI, Page.BarStaticItem_CapsLock, "CAPS LOCK"), Tuple.Create(16UI, Page.BarStaticItem_NumLock, "NUM LOCK")}
+            For Each expected In {key.Item3, ""}
+                XkbLockModifiers(display, &H100, key.Item1, If(expected = "", 0, key.Item1))
+                XSync(display, False)
+                Dim until = Date.Now.AddSeconds(3)
+                While key.Item2.Caption <> expected AndAlso Date.Now < until
+                    System.Windows.Forms.Application.DoEvents()
+                End While
+                Assert.Equal(expected, key.Item2.Caption)
+            Next
+        Next
         Close(f)
     End Sub
 
@@ -126,6 +151,33 @@ Public Class WordProcessorTests
             SaveAndReopen(folder & "b" & kind.ToString(), kind)
             Assert.Equal("Tab" & vbTab & "and  two" & vbLf & "  lines é", Editor.Text)
         Next
+        Close(f)
+    End Sub
+
+    <Fact>
+    Public Sub TheFileNamesExtensionGivesTheFormat()
+        Dim f = Shown(), file = folder & "typed.docx"
+        IO.File.Delete(file)
+        Editor.Text = "by name"
+        Accepting("Save As", AddressOf Editor.SaveDocument, file)
+        Assert.Equal("PK", IO.File.ReadAllText(file).Substring(0, 2))
+        Editor.CreateNewDocument(True)
+        Accepting("Open", Sub() GetType(RichEditControl).GetMethod("OnKeyDown", Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic).Invoke(Editor, {New KeyEventArgs(Keys.Control Or Keys.O)}), file)
+        Assert.Equal("by name", Editor.Text)
+        Close(f)
+    End Sub
+
+    <Fact>
+    Public Sub ASelectedDocumentIsReplaced()
+        Dim f = Shown()
+        Editor.Text = String.Join(vbLf, Enumerable.Repeat("word", 3000))
+        Editor.Modified = False
+        Editor.Focus()
+        Editor.Select(Editor.TextLength, 0)
+        Editor.ScrollToCaret()
+        Editor.SelectAll()
+        Editor.CreateNewDocument(True)
+        Assert.Equal("", Editor.Text)
         Close(f)
     End Sub
 
