@@ -76,6 +76,7 @@ Public Class WordProcessorTests
 
     <Fact>
     Public Sub NewDocumentTakesTheDefaults()
+        Dim size = Settings.DefaultFontSize
         Settings.DefaultFontSize = 15
         Dim f = Shown()
         Assert.Equal(15, Editor.Font.SizeInPoints)
@@ -83,7 +84,7 @@ Public Class WordProcessorTests
         Assert.Equal(Settings.WPPageColour.ToArgb(), Editor.BackColor.ToArgb())
         Assert.Equal(Settings.WPFontColour.ToArgb(), Editor.ForeColor.ToArgb())
         Assert.False(Editor.CanUndo)
-        Settings.DefaultFontSize = 11
+        Settings.DefaultFontSize = size
         Close(f)
     End Sub
 
