@@ -248,7 +248,11 @@ Namespace DevExpress.XtraRichEdit
             Dim caret = CaretLine()
             Dim rows = Enumerable.Range(0, lineStarts.Count - 1).Select(Function(line) New LayoutRow(lineStarts(line), lineStarts(line + 1) - lineStarts(line) + If(line = caret AndAlso lineStarts(line + 1) = SelectionStart, 1, 0))).ToList()
             Dim rowsPerPage = Math.Max(1, CInt(Math.Floor(paper.Height / Font.GetHeight(72))))
-            Return Enumerable.Range(0, (rows.Count + rowsPerPage - 1) \ rowsPerPage).Select(Function(page) New LayoutPage(rows.Skip(page * rowsPerPage).Take(rowsPerPage).ToList())).ToList()
+            Dim pages As New List(Of LayoutPage)
+            For first = 0 To rows.Count - 1 Step rowsPerPage
+                pages.Add(New LayoutPage(rows.GetRange(first, Math.Min(rowsPerPage, rows.Count - first))))
+            Next
+            Return pages
         End Function
 
         ' Mono's editor keeps the caret's line apart from its index; elsewhere the index gives it.
