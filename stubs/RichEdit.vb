@@ -1,5 +1,5 @@
-' Stand-in for DevExpress.XtraRichEdit and DevExpress.Drawing.Printing: .docx through NPOI,
-' .odt through System.IO.Compression, .rtf natively, .doc read through OpenMcdf and saved with an RTF body.
+' Stand-in for DevExpress.XtraRichEdit and DevExpress.Drawing.Printing: .docx read from its XML and written
+' through NPOI, .odt through System.IO.Compression, .rtf natively, .doc read through OpenMcdf and saved with an RTF body.
 Imports System.ComponentModel
 Imports System.IO.Compression
 Imports System.Text
@@ -88,6 +88,7 @@ Namespace DevExpress.XtraRichEdit
         Private Shared ReadOnly Formats As DocumentFormat() = {DocumentFormat.Doc, DocumentFormat.OpenXml, DocumentFormat.Rtf, DocumentFormat.OpenDocument}
         Private Const Filter As String = "Word 97-2003 Document|*.doc|Word Document|*.docx|Rich Text Format|*.rtf|OpenDocument Text|*.odt"
         Private Shared ReadOnly TextNs As XNamespace = "urn:oasis:names:tc:opendocument:xmlns:text:1.0"
+        Private Shared ReadOnly WordNs As XNamespace = "http://schemas.openxmlformats.org/wordprocessingml/2006/main"
         Private _activeViewType As RichEditViewType = RichEditViewType.PrintLayout
         Private replacing As Boolean
         Private lastText As String = ""
@@ -267,8 +268,9 @@ Namespace DevExpress.XtraRichEdit
         Private Shared Function ReadBody(fileName As String, format As DocumentFormat) As String
             Select Case format
                 Case DocumentFormat.OpenXml
-                    Using stream = File.OpenRead(fileName)
-                        Return String.Join(vbLf, New XWPFDocument(stream).Paragraphs.Select(Function(paragraph) paragraph.Text))
+                    Using zip = ZipFile.OpenRead(fileName)
+                        Dim document = XDocument.Load(zip.GetEntry("word/document.xml").Open(), LoadOptions.PreserveWhitespace)
+                        Return String.Join(vbLf, document.Descendants(WordNs + "p").Select(Function(paragraph) String.Concat(paragraph.Nodes().Select(AddressOf DocxText))))
                     End Using
                 Case DocumentFormat.OpenDocument
                     Using zip = ZipFile.OpenRead(fileName)
@@ -323,6 +325,19 @@ Namespace DevExpress.XtraRichEdit
                 Case "note", "annotation" : Return ""
             End Select
             Return String.Concat(element.Nodes().Select(AddressOf OdfText))
+        End Function
+
+        ' A paragraph's properties and the paragraphs nested in it (text boxes) add nothing to its own line.
+        Private Shared Function DocxText(node As XNode) As String
+            Dim element = TryCast(node, XElement)
+            If element Is Nothing Then Return ""
+            Select Case element.Name
+                Case WordNs + "t" : Return element.Value
+                Case WordNs + "tab" : Return vbTab
+                Case WordNs + "br", WordNs + "cr" : Return vbLf
+                Case WordNs + "pPr", WordNs + "rPr", WordNs + "p" : Return ""
+            End Select
+            Return String.Concat(element.Nodes().Select(AddressOf DocxText))
         End Function
 
         ' Runs of spaces and a leading space go in text:s, which ODF does not collapse.

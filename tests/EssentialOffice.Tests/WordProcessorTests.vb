@@ -46,7 +46,7 @@ Public Class WordProcessorTests
     <Fact>
     Public Sub FilesOpenWithTheirText()
         Dim f = Shown()
-        Dim doc = folder & "a.doc", odt = folder & "a.odt"
+        Dim doc = folder & "a.doc", odt = folder & "a.odt", docx = folder & "a.docx"
         ' Word 97-2003: an 8-bit piece and a UTF-16 piece in the piece table of the 1Table stream.
         Dim word(2047) As Byte, table(32) As Byte
         Put(word, 0, &HA5EC, 10, &H200, 32, 14, 62, 22, 76, 21)
@@ -60,13 +60,18 @@ Public Class WordProcessorTests
                 End Using
             Next
         End Using
-        Using zip As New ZipOutputStream(File.Create(odt))
-            zip.PutNextEntry(New ZipEntry("content.xml"))
-            Dim content = Encoding.UTF8.GetBytes("<o:document-content xmlns:o=""urn:oasis:names:tc:opendocument:xmlns:office:1.0"" xmlns:t=""urn:oasis:names:tc:opendocument:xmlns:text:1.0""><o:body><o:text><t:h>Head</t:h><t:p>A<t:s t:c=""2""/><t:span>b</t:span><t:tab/>c</t:p></o:text></o:body></o:document-content>")
-            zip.Write(content, 0, content.Length)
-        End Using
+        ' ISO/IEC 29500 alignments (start, end) as LibreOffice writes them, and tab stops in the paragraph's properties.
+        For Each part In {Tuple.Create(odt, "content.xml", "<o:document-content xmlns:o=""urn:oasis:names:tc:opendocument:xmlns:office:1.0"" xmlns:t=""urn:oasis:names:tc:opendocument:xmlns:text:1.0""><o:body><o:text><t:h>Head</t:h><t:p>A<t:s t:c=""2""/><t:span>b</t:span><t:tab/>c</t:p></o:text></o:body></o:document-content>"),
+                          Tuple.Create(docx, "word/document.xml", "<w:document xmlns:w=""http://schemas.openxmlformats.org/wordprocessingml/2006/main""><w:body><w:p><w:pPr><w:jc w:val=""start""/><w:tabs><w:tab w:val=""left"" w:pos=""709""/></w:tabs></w:pPr><w:r><w:t>Eins</w:t><w:tab/><w:t xml:space=""preserve""> zwei</w:t></w:r></w:p><w:p><w:pPr><w:jc w:val=""end""/></w:pPr><w:r><w:t>drei</w:t><w:br/><w:t>vier</w:t></w:r></w:p></w:body></w:document>")}
+            Using zip As New ZipOutputStream(File.Create(part.Item1))
+                zip.PutNextEntry(New ZipEntry(part.Item2))
+                Dim content = Encoding.UTF8.GetBytes(part.Item3)
+                zip.Write(content, 0, content.Length)
+            End Using
+        Next
         For Each c In {Tuple.Create(doc, DocumentFormat.Doc, "Bin one" & vbLf & "zwei drei"),
-                       Tuple.Create(odt, DocumentFormat.OpenDocument, "Head" & vbLf & "A  b" & vbTab & "c")}
+                       Tuple.Create(odt, DocumentFormat.OpenDocument, "Head" & vbLf & "A  b" & vbTab & "c"),
+                       Tuple.Create(docx, DocumentFormat.OpenXml, "Eins" & vbTab & " zwei" & vbLf & "drei" & vbLf & "vier")}
             Editor.LoadDocument(c.Item1, c.Item2)
             Assert.Equal(c.Item3, Editor.Text)
             Assert.Equal("Words: 4", Page.BarStaticItem_WordCount.Caption)
