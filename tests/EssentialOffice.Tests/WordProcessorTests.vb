@@ -96,9 +96,10 @@ Public Class WordProcessorTests
     <Fact>
     Public Sub StatusBarFollowsTextAndCaret()
         Dim f = Shown()
-        Editor.Text = "one  two" & vbLf & "three-four five " & String.Join(" ", Enumerable.Repeat("word", 2000))
-        Assert.Equal("Words: 2004", Page.BarStaticItem_WordCount.Caption)
-        Assert.Matches("^Page: 1/[3-9]$", Page.BarStaticItem_PageCount.Caption)
+        ' 250 one-word lines fill more than two pages whatever the window and font size the settings hold.
+        Editor.Text = "one  two" & vbLf & "three-four five " & String.Join(" ", Enumerable.Repeat("word", 2000)) & vbLf & String.Join(vbLf, Enumerable.Repeat("word", 250))
+        Assert.Equal("Words: 2254", Page.BarStaticItem_WordCount.Caption)
+        Assert.Matches("^Page: 1/([3-9]|\d\d+)$", Page.BarStaticItem_PageCount.Caption)
         Editor.Select(12, 0)
         Assert.Equal("Line: 2", Page.BarStaticItem_Line.Caption)
         Assert.Equal("Column: 4", Page.BarStaticItem_Column.Caption)
@@ -109,7 +110,7 @@ Public Class WordProcessorTests
         Send(Editor, &H100, Keys.End)
         Assert.Equal({"Line: 3", "Column: " & Editor.GetFirstCharIndexFromLine(3) - wrapped + 1}, {Page.BarStaticItem_Line.Caption, Page.BarStaticItem_Column.Caption})
         Editor.Select(Editor.TextLength, 0)
-        Assert.Matches("^Page: (\d)/\1$", Page.BarStaticItem_PageCount.Caption)
+        Assert.Matches("^Page: (\d+)/\1$", Page.BarStaticItem_PageCount.Caption)
         Close(f)
     End Sub
 
