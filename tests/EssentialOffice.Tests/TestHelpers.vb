@@ -9,26 +9,18 @@ Public Module TestHelpers
     Public Function Answering(action As Action, ParamArray answers As Tuple(Of String, DialogResult)()) As List(Of String)
         Dim seen As New List(Of String)
         Dim pending As New Queue(Of Tuple(Of String, DialogResult))(answers)
-        Dim timer As New Timer With {.Interval = 50}
-        AddHandler timer.Tick, Sub()
-                                   For Each f As Form In Application.OpenForms.Cast(Of Form).ToList()
-                                       If f.Modal AndAlso pending.Count > 0 AndAlso f.Text = pending.Peek().Item1 Then
-                                           seen.Add(f.Text)
-                                           f.DialogResult = pending.Dequeue().Item2
-                                       ElseIf f.Modal AndAlso f.Text.StartsWith("Unsaved ") Then
-                                           ' An unexpected question is seen and answered No rather than left waiting.
-                                           seen.Add(f.Text)
-                                           f.DialogResult = DialogResult.No
-                                       End If
-                                   Next
-                               End Sub
-        timer.Start()
-        Try
-            action()
-        Finally
-            timer.Stop()
-            timer.Dispose()
-        End Try
+        Ticking(action, Sub()
+                            For Each f As Form In Application.OpenForms.Cast(Of Form).ToList()
+                                If f.Modal AndAlso pending.Count > 0 AndAlso f.Text = pending.Peek().Item1 Then
+                                    seen.Add(f.Text)
+                                    f.DialogResult = pending.Dequeue().Item2
+                                ElseIf f.Modal AndAlso f.Text.StartsWith("Unsaved ") Then
+                                    ' An unexpected question is seen and answered No rather than left waiting.
+                                    seen.Add(f.Text)
+                                    f.DialogResult = DialogResult.No
+                                End If
+                            Next
+                        End Sub)
         Return seen
     End Function
 
@@ -37,13 +29,18 @@ Public Module TestHelpers
     ''' given, and its accept button pressed: Mono's file dialogs ignore a DialogResult set from outside.
     ''' </summary>
     Public Sub Accepting(caption As String, action As Action, Optional fileName As String = Nothing)
+        Ticking(action, Sub()
+                            For Each dialog As Form In Application.OpenForms.Cast(Of Form).Where(Function(f) f.Modal AndAlso f.Text = caption).ToList()
+                                If fileName IsNot Nothing Then dialog.Controls.OfType(Of ComboBox)().First(Function(c) c.DropDownStyle = ComboBoxStyle.DropDown).Text = fileName
+                                dialog.AcceptButton.PerformClick()
+                            Next
+                        End Sub)
+    End Sub
+
+    ''' <summary>Runs action and calls tick every 50 ms until it returns, also while a modal window it opened waits.</summary>
+    Private Sub Ticking(action As Action, tick As Action)
         Dim timer As New Timer With {.Interval = 50}
-        AddHandler timer.Tick, Sub()
-                                   For Each dialog As Form In Application.OpenForms.Cast(Of Form).Where(Function(f) f.Modal AndAlso f.Text = caption).ToList()
-                                       If fileName IsNot Nothing Then dialog.Controls.OfType(Of ComboBox)().First(Function(c) c.DropDownStyle = ComboBoxStyle.DropDown).Text = fileName
-                                       dialog.AcceptButton.PerformClick()
-                                   Next
-                               End Sub
+        AddHandler timer.Tick, Sub() tick()
         timer.Start()
         Try
             action()
