@@ -66,7 +66,7 @@ Partial Class Form1
         Me.NavBarGroup1.ItemLinks.AddRange(New DevExpress.XtraNavBar.NavBarItemLink() {New DevExpress.XtraNavBar.NavBarItemLink(Me.NavBarItem_WordProcessor), New DevExpress.XtraNavBar.NavBarItemLink(Me.NavBarItem_Spreadsheet), New DevExpress.XtraNavBar.NavBarItemLink(Me.NavBarItem_Diagram), New DevExpress.XtraNavBar.NavBarItemLink(Me.NavBarItem_PDFViewer), New DevExpress.XtraNavBar.NavBarItemLink(Me.NavBarItem_Calendar), New DevExpress.XtraNavBar.NavBarItemLink(Me.NavBarItem_Options), New DevExpress.XtraNavBar.NavBarItemLink(Me.NavBarItem_About)})
         Me.NavBarGroup1.Name = "NavBarGroup1"
         Me.NavBarGroup1.NavigationPaneVisible = False
-        Me.NavBarGroup1.SelectedLinkIndex = 7
+        Me.NavBarGroup1.SelectedLinkIndex = 0
         '
         'NavBarItem_WordProcessor
         '

@@ -37,6 +37,9 @@ Public Class Form1
     ''' member of this class, so every diagram created later sees the re-registered themes.
     ''' </summary>
     Shared Sub New()
+        ' Load upgrades and fills the settings only later, so the font is made ready here first.
+        If My.Settings.SettingsUpdateRequired Then My.Settings.Upgrade()
+        If My.Settings.DefaultFont = "" Then My.Settings.DefaultFont = "Arial"
         'This line of code sets the Font
         Dim themeList As List(Of DiagramTheme) = ThemeRegistrator.Themes.ToList
         Dim newFontSettings As DiagramFontSettings = New DiagramFontSettings(My.Settings.DefaultFontSize, New FontFamilyInfo(My.Settings.DefaultFont), New DiagramFontEffects(False, False, False, False))
@@ -81,10 +84,10 @@ Public Class Form1
             ' Index 0 is the executable path, so the real arguments start at 1.
             For i = 1 To Environment.GetCommandLineArgs.Length - 1
                 Dim command As String = Environment.GetCommandLineArgs(i)
-                ' EndsWith here is case-sensitive, so an argument ending in ".DOCX" matches no
-                ' branch and opens nothing. Each extension is tested on its own, and ".xlsx" does
-                ' not end with ".xls", so one argument opens at most one file.
-                If command.ToString.EndsWith(".docx") Then
+                ' The extension is compared in lower case, so ".DOCX" opens as ".docx" does. Each
+                ' extension is tested on its own, and ".xlsx" does not end with ".xls", so one
+                ' argument opens at most one file.
+                If command.ToString.ToLower.EndsWith(".docx") Then
                     ' Clicking first hosts the control in PanelControl1, which runs the
                     ' default-font setup in PanelControl1_ControlAdded before the file is loaded.
                     ' A missing file still switches to the page.
@@ -95,7 +98,7 @@ Public Class Form1
                         XtraMessageBox.Show("Could not find file " & command, "Essential Office", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
                     End If
                 End If
-                If command.ToString.EndsWith(".doc") Then
+                If command.ToString.ToLower.EndsWith(".doc") Then
                     NavBarItem_WordProcessor.Links(0).PerformClick()
                     If File.Exists(command) Then
                         XtraUserControl_WP.Instance.RichEditControl1.LoadDocument(command, DevExpress.XtraRichEdit.DocumentFormat.Doc)
@@ -103,7 +106,7 @@ Public Class Form1
                         XtraMessageBox.Show("Could not find file " & command, "Essential Office", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
                     End If
                 End If
-                If command.ToString.EndsWith(".rtf") Then
+                If command.ToString.ToLower.EndsWith(".rtf") Then
                     NavBarItem_WordProcessor.Links(0).PerformClick()
                     If File.Exists(command) Then
                         XtraUserControl_WP.Instance.RichEditControl1.LoadDocument(command, DevExpress.XtraRichEdit.DocumentFormat.Rtf)
@@ -111,7 +114,7 @@ Public Class Form1
                         XtraMessageBox.Show("Could not find file " & command, "Essential Office", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
                     End If
                 End If
-                If command.ToString.EndsWith(".odt") Then
+                If command.ToString.ToLower.EndsWith(".odt") Then
                     NavBarItem_WordProcessor.Links(0).PerformClick()
                     If File.Exists(command) Then
                         XtraUserControl_WP.Instance.RichEditControl1.LoadDocument(command, DevExpress.XtraRichEdit.DocumentFormat.OpenDocument)
@@ -119,7 +122,7 @@ Public Class Form1
                         XtraMessageBox.Show("Could not find file " & command, "Essential Office", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
                     End If
                 End If
-                If command.ToString.EndsWith(".xls") Then
+                If command.ToString.ToLower.EndsWith(".xls") Then
                     NavBarItem_Spreadsheet.Links(0).PerformClick()
                     If File.Exists(command) Then
                         XtraUserControl_SS.Instance.SpreadsheetControl1.LoadDocument(command, DevExpress.Spreadsheet.DocumentFormat.Xls)
@@ -127,7 +130,7 @@ Public Class Form1
                         XtraMessageBox.Show("Could not find file " & command, "Essential Office", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
                     End If
                 End If
-                If command.ToString.EndsWith(".xlsx") Then
+                If command.ToString.ToLower.EndsWith(".xlsx") Then
                     NavBarItem_Spreadsheet.Links(0).PerformClick()
                     If File.Exists(command) Then
                         XtraUserControl_SS.Instance.SpreadsheetControl1.LoadDocument(command, DevExpress.Spreadsheet.DocumentFormat.OpenXml)
@@ -135,7 +138,7 @@ Public Class Form1
                         XtraMessageBox.Show("Could not find file " & command, "Essential Office", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
                     End If
                 End If
-                If command.ToString.EndsWith(".csv") Then
+                If command.ToString.ToLower.EndsWith(".csv") Then
                     NavBarItem_Spreadsheet.Links(0).PerformClick()
                     If File.Exists(command) Then
                         XtraUserControl_SS.Instance.SpreadsheetControl1.LoadDocument(command, DevExpress.Spreadsheet.DocumentFormat.Csv)
@@ -143,7 +146,7 @@ Public Class Form1
                         XtraMessageBox.Show("Could not find file " & command, "Essential Office", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
                     End If
                 End If
-                If command.ToString.EndsWith(".pdf") Then
+                If command.ToString.ToLower.EndsWith(".pdf") Then
                     NavBarItem_PDFViewer.Links(0).PerformClick()
                     If File.Exists(command) Then
                         XtraUserControl_PDF.Instance.PdfViewer1.LoadDocument(command)
@@ -203,6 +206,7 @@ Public Class Form1
             PanelControl1.Controls.Add(XtraUserControl_SS.Instance)
             XtraUserControl_SS.Instance.Dock = DockStyle.Fill
             XtraUserControl_SS.Instance.BringToFront()
+            XtraUserControl_SS.Instance.SpreadsheetControl1.Modified = False
         Else
             XtraUserControl_SS.Instance.BringToFront()
         End If
@@ -213,7 +217,6 @@ Public Class Form1
             End If
         Catch ex As Exception
         End Try
-        XtraUserControl_SS.Instance.SpreadsheetControl1.Modified = False
         NavBarGroup1.SelectedLinkIndex = 1
     End Sub
 
@@ -327,7 +330,8 @@ Public Class Form1
     ''' <summary>
     ''' Window placement and settings are saved before any prompt, so they persist even when closing
     ''' is cancelled. Prompts run in the order word processor, spreadsheet, calendar, diagram.
-    ''' Cancel on any of them stops at once and skips the rest.
+    ''' Cancel on any of them, or a Yes whose save is cancelled or fails, stops at once and skips
+    ''' the rest.
     ''' </summary>
     Private Sub Form1_FormClosing(sender As Object, e As FormClosingEventArgs) Handles MyBase.FormClosing
         'Save the window size and position
@@ -344,7 +348,8 @@ Public Class Form1
                 Return
             Else
                 XtraUserControl_WP.Instance.RichEditControl1.SaveDocument()
-                e.Cancel = False
+                e.Cancel = XtraUserControl_WP.Instance.RichEditControl1.Modified
+                If e.Cancel Then Return
             End If
         End If
         'Check Spreadsheet for unsaved documents
@@ -360,7 +365,8 @@ Public Class Form1
             Else
                 Dim comm As DevExpress.XtraSpreadsheet.Commands.SaveDocumentCommand = New DevExpress.XtraSpreadsheet.Commands.SaveDocumentCommand(XtraUserControl_SS.Instance.SpreadsheetControl1)
                 comm.Execute()
-                e.Cancel = False
+                e.Cancel = XtraUserControl_SS.Instance.SpreadsheetControl1.Modified
+                If e.Cancel Then Return
             End If
         End If
         If XtraUserControl_CAL.Instance.CalendarNeedsSaving Then
@@ -395,7 +401,13 @@ Public Class Form1
                     Try
                         XtraUserControl_CAL.Instance.SchedulerStorage1.Appointments.SaveToXml(SaveFileDialog1.FileName)
                     Catch ex As Exception
+                        XtraMessageBox.Show(ex.Message, "Essential Office", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
+                        e.Cancel = True
+                        Return
                     End Try
+                Else
+                    e.Cancel = True
+                    Return
                 End If
                 e.Cancel = False
             End If
@@ -410,7 +422,7 @@ Public Class Form1
                 e.Cancel = True
             Else
                 XtraUserControl_DIAG.Instance.DiagramControl1.SaveFile()
-                e.Cancel = False
+                e.Cancel = XtraUserControl_DIAG.Instance.DiagramControl1.HasChanges
             End If
         End If
     End Sub

@@ -247,7 +247,7 @@ Partial Public Class XtraUserControl_WP
         'Ignore if no changes have been made
         If Not RichEditControl1.Modified Then
             ' An unmodified document closes without a prompt. Yes saves and No discards. There is
-            ' no Cancel choice and e.Cancel is never set, so closing always continues.
+            ' no Cancel choice; only a save that is cancelled or fails keeps the document open.
             Return
         End If
 
@@ -258,6 +258,7 @@ Partial Public Class XtraUserControl_WP
         Else
             'Save changes
             RichEditControl1.SaveDocument()
+            e.Cancel = RichEditControl1.Modified
         End If
     End Sub
 

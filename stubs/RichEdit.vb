@@ -148,7 +148,13 @@ Namespace DevExpress.XtraRichEdit
                 End Using
             End If
             RaiseEvent BeforeExport(Me, New BeforeExportEventArgs)
-            WriteBody(save.CurrentFileName, save.CurrentFormat)
+            ' A file that can't be written is reported and the document stays modified.
+            Try
+                WriteBody(save.CurrentFileName, save.CurrentFormat)
+            Catch ex As Exception
+                MessageBox.Show(ex.Message, "Save Document", MessageBoxButtons.OK, MessageBoxIcon.Error)
+                Return
+            End Try
             Modified = False
         End Sub
 

@@ -51,6 +51,11 @@ Public Class CalendarTests
         Appointments.Add(New Appointment With {.Subject = "Team <meeting> & lunch", .Start = #2026-12-17 13:00#, .End = #2026-12-17 14:30#})
         Assert.Equal({"Unsaved Calendar"}, Answering(AddressOf f.Close, Answer("Unsaved Calendar", DialogResult.Cancel)))
         Assert.False(f.IsDisposed)
+        ' A Yes whose Save As is cancelled, or whose file can't be written, keeps the app open.
+        Answering(AddressOf f.Close, Answer("Unsaved Calendar", DialogResult.Yes), Answer("Save As", DialogResult.Cancel))
+        Assert.False(f.IsDisposed)
+        Answering(Sub() Accepting("Save As", AddressOf f.Close, "/proc/calendar.xml"), Answer("Unsaved Calendar", DialogResult.Yes), Answer("Essential Office", DialogResult.OK))
+        Assert.False(f.IsDisposed)
         Answering(Sub() Accepting("Save As", AddressOf f.Close), Answer("Unsaved Calendar", DialogResult.Yes))
         Assert.True(f.IsDisposed)
         Restart()

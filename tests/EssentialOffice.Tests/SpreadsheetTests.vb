@@ -72,7 +72,10 @@ Public Class SpreadsheetTests
         Type(2, 0, "edited")
         Assert.Equal({"Unsaved Spreadsheet"}, Close(f, DialogResult.Cancel))
         Assert.True(f.Visible)
-        Close(f, DialogResult.Yes)
+        ' Coming back to the page keeps the edit unsaved.
+        f.NavBarItem_Options.Links(0).PerformClick()
+        f.NavBarItem_Spreadsheet.Links(0).PerformClick()
+        Assert.Equal({"Unsaved Spreadsheet"}, Close(f, DialogResult.Yes))
         Assert.True(f.IsDisposed)
         Using stream = File.OpenRead(target)
             Dim book = New NPOI.HSSF.UserModel.HSSFWorkbook(stream)

@@ -194,6 +194,8 @@ Public Class WordProcessorTests
         Editor.Text = "unsaved"
         Assert.Equal({"Save As"}, Answering(Sub() Editor.SaveDocument(), Answer("Save As", DialogResult.Cancel)))
         Assert.True(Editor.Modified)
+        Answering(Sub() Page.FileCloseButton_WordProcessor.PerformClick(), Answer("Unsaved Document", DialogResult.Yes), Answer("Save As", DialogResult.Cancel))
+        Assert.Equal("unsaved", Editor.Text)
         Dim file = folder & "c.docx"
         SaveAndReopen(file, DocumentFormat.OpenXml)
         Editor.Text = "saved"
@@ -213,6 +215,8 @@ Public Class WordProcessorTests
         Dim f = Shown()
         Editor.Text = "changed"
         Answering(Sub() f.Close(), Answer("Unsaved Document", DialogResult.Cancel))
+        Assert.False(f.IsDisposed)
+        Answering(Sub() f.Close(), Answer("Unsaved Document", DialogResult.Yes), Answer("Save As", DialogResult.Cancel))
         Assert.False(f.IsDisposed)
         Answering(Sub() f.Close(), Answer("Unsaved Document", DialogResult.No))
         Assert.True(f.IsDisposed)
