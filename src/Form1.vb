@@ -87,7 +87,7 @@ Public Class Form1
                 ' The extension is compared in lower case, so ".DOCX" opens as ".docx" does. Each
                 ' extension is tested on its own, and ".xlsx" does not end with ".xls", so one
                 ' argument opens at most one file.
-                If command.ToString.ToLower.EndsWith(".docx") Then
+                If command.ToLower.EndsWith(".docx") Then
                     ' Clicking first hosts the control in PanelControl1, which runs the
                     ' default-font setup in PanelControl1_ControlAdded before the file is loaded.
                     ' A missing file still switches to the page.
@@ -98,7 +98,7 @@ Public Class Form1
                         XtraMessageBox.Show("Could not find file " & command, "Essential Office", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
                     End If
                 End If
-                If command.ToString.ToLower.EndsWith(".doc") Then
+                If command.ToLower.EndsWith(".doc") Then
                     NavBarItem_WordProcessor.Links(0).PerformClick()
                     If File.Exists(command) Then
                         XtraUserControl_WP.Instance.RichEditControl1.LoadDocument(command, DevExpress.XtraRichEdit.DocumentFormat.Doc)
@@ -106,7 +106,7 @@ Public Class Form1
                         XtraMessageBox.Show("Could not find file " & command, "Essential Office", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
                     End If
                 End If
-                If command.ToString.ToLower.EndsWith(".rtf") Then
+                If command.ToLower.EndsWith(".rtf") Then
                     NavBarItem_WordProcessor.Links(0).PerformClick()
                     If File.Exists(command) Then
                         XtraUserControl_WP.Instance.RichEditControl1.LoadDocument(command, DevExpress.XtraRichEdit.DocumentFormat.Rtf)
@@ -114,7 +114,7 @@ Public Class Form1
                         XtraMessageBox.Show("Could not find file " & command, "Essential Office", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
                     End If
                 End If
-                If command.ToString.ToLower.EndsWith(".odt") Then
+                If command.ToLower.EndsWith(".odt") Then
                     NavBarItem_WordProcessor.Links(0).PerformClick()
                     If File.Exists(command) Then
                         XtraUserControl_WP.Instance.RichEditControl1.LoadDocument(command, DevExpress.XtraRichEdit.DocumentFormat.OpenDocument)
@@ -122,7 +122,7 @@ Public Class Form1
                         XtraMessageBox.Show("Could not find file " & command, "Essential Office", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
                     End If
                 End If
-                If command.ToString.ToLower.EndsWith(".xls") Then
+                If command.ToLower.EndsWith(".xls") Then
                     NavBarItem_Spreadsheet.Links(0).PerformClick()
                     If File.Exists(command) Then
                         XtraUserControl_SS.Instance.SpreadsheetControl1.LoadDocument(command, DevExpress.Spreadsheet.DocumentFormat.Xls)
@@ -130,7 +130,7 @@ Public Class Form1
                         XtraMessageBox.Show("Could not find file " & command, "Essential Office", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
                     End If
                 End If
-                If command.ToString.ToLower.EndsWith(".xlsx") Then
+                If command.ToLower.EndsWith(".xlsx") Then
                     NavBarItem_Spreadsheet.Links(0).PerformClick()
                     If File.Exists(command) Then
                         XtraUserControl_SS.Instance.SpreadsheetControl1.LoadDocument(command, DevExpress.Spreadsheet.DocumentFormat.OpenXml)
@@ -138,7 +138,7 @@ Public Class Form1
                         XtraMessageBox.Show("Could not find file " & command, "Essential Office", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
                     End If
                 End If
-                If command.ToString.ToLower.EndsWith(".csv") Then
+                If command.ToLower.EndsWith(".csv") Then
                     NavBarItem_Spreadsheet.Links(0).PerformClick()
                     If File.Exists(command) Then
                         XtraUserControl_SS.Instance.SpreadsheetControl1.LoadDocument(command, DevExpress.Spreadsheet.DocumentFormat.Csv)
@@ -146,7 +146,7 @@ Public Class Form1
                         XtraMessageBox.Show("Could not find file " & command, "Essential Office", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
                     End If
                 End If
-                If command.ToString.ToLower.EndsWith(".pdf") Then
+                If command.ToLower.EndsWith(".pdf") Then
                     NavBarItem_PDFViewer.Links(0).PerformClick()
                     If File.Exists(command) Then
                         XtraUserControl_PDF.Instance.PdfViewer1.LoadDocument(command)

@@ -19,8 +19,8 @@ Public Class XtraUserControl_OPT
         ' The size items are the strings "10", "11" and "12", so the stored Single is turned to
         ' text to match one; a stored 11 selects "11".
         ComboBoxEdit_FontSize.SelectedItem = My.Settings.DefaultFontSize.ToString
-        ComboBoxEdit_SpellCheckerLanguage.SelectedItem = My.Settings.DefaultSpellCheckerLanguage.ToString
-        ComboBoxEdit_DefaultApplication.SelectedItem = My.Settings.DefaultApplication.ToString
+        ComboBoxEdit_SpellCheckerLanguage.SelectedItem = My.Settings.DefaultSpellCheckerLanguage
+        ComboBoxEdit_DefaultApplication.SelectedItem = My.Settings.DefaultApplication
         ToggleSwitch_DarkModeSupport.IsOn = My.Settings.DarkModeSupport
         ColorPickEdit_Font.Color = My.Settings.WPFontColour
         ColorPickEdit_Page.Color = My.Settings.WPPageColour
