@@ -220,7 +220,7 @@ Public Class Form1
         NavBarGroup1.SelectedLinkIndex = 1
     End Sub
 
-    Private Sub NavBarItem_Diagrams_LinkClicked(sender As Object, e As NavBarLinkEventArgs) Handles NavBarItem_Diagram.LinkClicked
+    Private Sub NavBarItem_Diagram_LinkClicked(sender As Object, e As NavBarLinkEventArgs) Handles NavBarItem_Diagram.LinkClicked
         If Not PanelControl1.Controls.Contains(XtraUserControl_DIAG.Instance) Then
             PanelControl1.Controls.Add(XtraUserControl_DIAG.Instance)
             XtraUserControl_DIAG.Instance.Dock = DockStyle.Fill

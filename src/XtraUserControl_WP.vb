@@ -97,37 +97,37 @@ Partial Public Class XtraUserControl_WP
 
         'SPELL CHECKING
         'Get Startup Path
-        Dim strCurrentDirectory As String = Application.StartupPath
+        Dim strStartupPath As String = Application.StartupPath
 
         'Create dictionaries
         'British English
         Dim englishDictionary As New SpellCheckerOpenOfficeDictionary()
         ' Dictionary files are resolved under the application's startup folder, not the working
         ' directory.
-        englishDictionary.DictionaryPath = strCurrentDirectory & "\Dictionaries\en_GB.dic"
-        englishDictionary.GrammarPath = strCurrentDirectory & "\Dictionaries\en_GB.aff"
+        englishDictionary.DictionaryPath = strStartupPath & "\Dictionaries\en_GB.dic"
+        englishDictionary.GrammarPath = strStartupPath & "\Dictionaries\en_GB.aff"
         englishDictionary.Culture = New System.Globalization.CultureInfo("en-GB")
         ' The dictionaries are added to the collection on each run of this handler.
         SpellChecker1.Dictionaries.Add(englishDictionary)
 
         'Spanish
         Dim spanishDictionary As New SpellCheckerOpenOfficeDictionary()
-        spanishDictionary.DictionaryPath = strCurrentDirectory & "\Dictionaries\es_ES.dic"
-        spanishDictionary.GrammarPath = strCurrentDirectory & "\Dictionaries\es_ES.aff"
+        spanishDictionary.DictionaryPath = strStartupPath & "\Dictionaries\es_ES.dic"
+        spanishDictionary.GrammarPath = strStartupPath & "\Dictionaries\es_ES.aff"
         spanishDictionary.Culture = New System.Globalization.CultureInfo("es-ES")
         SpellChecker1.Dictionaries.Add(spanishDictionary)
 
         'French
         Dim frenchDictionary As New SpellCheckerOpenOfficeDictionary()
-        frenchDictionary.DictionaryPath = strCurrentDirectory & "\Dictionaries\fr-moderne.dic"
-        frenchDictionary.GrammarPath = strCurrentDirectory & "\Dictionaries\fr-moderne.aff"
+        frenchDictionary.DictionaryPath = strStartupPath & "\Dictionaries\fr-moderne.dic"
+        frenchDictionary.GrammarPath = strStartupPath & "\Dictionaries\fr-moderne.aff"
         frenchDictionary.Culture = New System.Globalization.CultureInfo("fr-FR")
         SpellChecker1.Dictionaries.Add(frenchDictionary)
 
         'German
         Dim germanDictionary As New SpellCheckerOpenOfficeDictionary()
-        germanDictionary.DictionaryPath = strCurrentDirectory & "\Dictionaries\de_DE_frami.dic"
-        germanDictionary.GrammarPath = strCurrentDirectory & "\Dictionaries\de_DE_frami.aff"
+        germanDictionary.DictionaryPath = strStartupPath & "\Dictionaries\de_DE_frami.dic"
+        germanDictionary.GrammarPath = strStartupPath & "\Dictionaries\de_DE_frami.aff"
         germanDictionary.Culture = New System.Globalization.CultureInfo("de-DE")
         SpellChecker1.Dictionaries.Add(germanDictionary)
 
