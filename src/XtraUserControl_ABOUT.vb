@@ -1,5 +1,4 @@
 Imports System.Diagnostics
-Imports System.Windows.Forms.VisualStyles.VisualStyleElement.ProgressBar
 Imports DesktopBridge
 
 Public Class XtraUserControl_ABOUT
