@@ -1,5 +1,6 @@
 ' Stand-in for the DevExpress.XtraSplashScreen library: the splash form is shown while the main form
-' is created and closed ClosingDelay ms after the main form is shown.
+' is created and closed ClosingDelay ms after the main form is shown. It is hidden first: while a
+' message box that the main form opens on Shown is up, Mono ignores Close on the splash.
 Imports DevExpress.LookAndFeel
 
 Namespace DevExpress.XtraSplashScreen
@@ -34,6 +35,7 @@ Namespace DevExpress.XtraSplashScreen
                                              Dim timer As New Timer With {.Interval = Math.Max(ClosingDelay, 1)}
                                              AddHandler timer.Tick, Sub()
                                                                         timer.Dispose()
+                                                                        splash.Hide()
                                                                         splash.Close()
                                                                     End Sub
                                              timer.Start()
