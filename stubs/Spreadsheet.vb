@@ -201,6 +201,11 @@ Namespace DevExpress.XtraSpreadsheet
         Friend Sub ShowFont()
             Dim font = Book.GetFontAt(0)
             DefaultCellStyle.Font = New Font(font.FontName, CSng(font.FontHeightInPoints))
+            ' Mono draws no text in a cell whose row has less than the text's height and 4 px of room.
+            RowTemplate.Height = Math.Max(22, TextRenderer.MeasureText("A", DefaultCellStyle.Font).Height + 4)
+            For Each row As DataGridViewRow In Rows
+                row.Height = RowTemplate.Height
+            Next
         End Sub
 
         Protected Overrides Sub OnCellValueNeeded(e As DataGridViewCellValueEventArgs)

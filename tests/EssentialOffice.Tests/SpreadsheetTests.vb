@@ -57,11 +57,28 @@ Public Class SpreadsheetTests
         Close(f, DialogResult.No)
     End Sub
 
-    <Fact>
-    Public Sub CellsShowTheDefaultFontFromOptions()
-        Dim f = Open(Nothing, Nothing)
+    <Theory>
+    <InlineData(Nothing, 0)>
+    <InlineData("Calibri", 12)>
+    Public Sub CellsShowTheDefaultFontFromOptions(font As String, size As Single)
         Dim settings = Global.Essential_Office.My.MySettings.Default
+        Dim savedFont = settings.DefaultFont, savedSize = settings.DefaultFontSize
+        settings.DefaultFont = If(font, savedFont)
+        settings.DefaultFontSize = If(size = 0, savedSize, size)
+        Dim f = Open(Nothing, Nothing)
         Assert.Equal(New Font(settings.DefaultFont, settings.DefaultFontSize), Sheet(0, 0).InheritedStyle.Font)
+        settings.DefaultFont = savedFont
+        settings.DefaultFontSize = savedSize
+        ' A typed value is drawn in black once its cell is no longer selected. C stays in view when an
+        ' earlier window left the shared page scrolled.
+        Type(1, 2, "Wg")
+        Sheet.CloseCellEditor(CellEditorEnterValueMode.Default)
+        Sheet.CurrentCell = Sheet(3, 3)
+        Dim cell = Sheet.GetCellDisplayRectangle(2, 1, False)
+        Using bitmap As New Bitmap(Sheet.Width, Sheet.Height)
+            Sheet.DrawToBitmap(bitmap, New Rectangle(Point.Empty, Sheet.Size))
+            Assert.Contains(Enumerable.Range(cell.Left, cell.Width).SelectMany(Function(x) Enumerable.Range(cell.Top, cell.Height).Select(Function(y) bitmap.GetPixel(x, y).R)), Function(r) r < 100)
+        End Using
         Close(f, DialogResult.No)
     End Sub
 
