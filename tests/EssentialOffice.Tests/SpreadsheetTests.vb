@@ -58,13 +58,13 @@ Public Class SpreadsheetTests
     End Sub
 
     <Theory>
-    <InlineData(Nothing, 0)>
+    <InlineData("Arial", 11)>
     <InlineData("Calibri", 12)>
     Public Sub CellsShowTheDefaultFontFromOptions(font As String, size As Single)
         Dim settings = Global.Essential_Office.My.MySettings.Default
         Dim savedFont = settings.DefaultFont, savedSize = settings.DefaultFontSize
-        settings.DefaultFont = If(font, savedFont)
-        settings.DefaultFontSize = If(size = 0, savedSize, size)
+        settings.DefaultFont = font
+        settings.DefaultFontSize = size
         Dim f = Open(Nothing, Nothing)
         Assert.Equal(New Font(settings.DefaultFont, settings.DefaultFontSize), Sheet(0, 0).InheritedStyle.Font)
         settings.DefaultFont = savedFont
